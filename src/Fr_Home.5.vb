@@ -1,0 +1,646 @@
+Imports System.IO
+Imports System.Management
+Imports System.Threading
+Imports Microsoft.Win32
+
+Partial Public Class Fr_Home
+    Inherits System.Windows.Forms.Form
+
+#Region "Webbrowser"
+
+    Private Sub webbrowser_DocumentComplete(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_DocumentCompleteEvent) _
+        Handles webbrowser.DocumentComplete
+        T_Indirizzo.Text = webbrowser.LocationURL
+    End Sub
+
+    Private Sub webbrowser_BeforeNavigate2(ByVal sender As Object,
+        ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event) _
+        Handles webbrowser.BeforeNavigate2
+        If LCase(Mid(e.uRL, 1, 10)) = "javascript" Then Exit Sub
+    End Sub
+
+#End Region
+
+#Region "WalletGarden"
+
+    Private Sub Pan_WalletGarden_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) _
+        Handles Pan_WalletGarden.Paint
+    End Sub
+
+    Private Sub Pan_WalletGarden_Resize(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Pan_WalletGarden.Resize
+        webbrowser.Location = New Point(10, 35)
+        webbrowser.Size = New Size(Pan_WalletGarden.Width - 20, Pan_WalletGarden.Height - 40)
+    End Sub
+
+    Public Function load_walletgarden()
+    End Function
+
+#End Region
+
+#Region "Load"
+
+    Private Sub Fr_Home_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Fr_NonConn.Fr_Home = Me
+        sblocca = 1
+        '...................................................
+        If File.Exists(Application.StartupPath & "\interbiblio.dll") Then
+            var.interTitolo = "InterBiblioClient"
+        Else
+            var.interTitolo = "InterNavClient"
+        End If
+
+        '...................................................
+        Location = New Point(0, 0)
+        isTest = File.Exists(Application.StartupPath & "\testclient.7")
+        isKiosk = File.Exists(Application.StartupPath & "\internav.exe")
+
+        If isTest Then
+            WindowState = FormWindowState.Normal
+            Size = New Size(500, 500)
+            TopMost = False
+        Else
+            WindowState = FormWindowState.Maximized
+            TopMost = True
+        End If
+
+        '...................................................
+        var.load = False
+        Call FixFPU()
+        Pan_Sfondo.Dock = DockStyle.Fill
+        Call load_Img()
+        '...................................................
+        Dim r As New Random()
+        timer_conn = r.Next(30)
+        Timer_Postazione.Enabled = True
+        Fr_NonConn.Timer1.Enabled = False
+    End Sub
+
+    Private Sub Fr_Home_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+
+        Messaggio = Messaggi_Enum.Postazione_Chiusura
+
+        Pan_Menu.Visible = False
+        Pan_WalletGarden.Visible = False
+        Pan_Gettoniera.Visible = False
+        Timer_Gettoniera.Enabled = False
+        Pan_Sfondo.Visible = True
+
+        '-- SALVO IL FILE INI
+        Call SalvaIni(Me)
+
+        '-- TOLGO LA CHIAVE DI REGISTRO --
+        If Not isTest Then
+            Call policy.Registry_Fissi(False, "")
+        End If
+
+        If log_err.Count > 0 Then
+
+            Dim fName As String
+            Dim fOpen As StreamWriter
+
+            For c As Integer = 0 To log_err.Count - 1 Step 5
+
+                Dim codice As String = log_err.Item(c + 0)
+                Dim codice1 As String = log_err.Item(c + 1)
+                Dim codice2 As String = log_err.Item(c + 2)
+                Dim codice3 As String = log_err.Item(c + 3)
+
+                fName = codice + Space(20 - Len(codice)) _
+                & codice1 + Space(20 - Len(codice1)) _
+                & codice2 + Space(20 - Len(codice2)) _
+                & codice3 + Space(20 - Len(codice3)) _
+                & log_err.Item(c + 4)
+
+                '-- SCRIVO IL FILE NECESSARIO --
+                fOpen = New StreamWriter(Application.StartupPath & "\" & c & ".weblog")
+                fOpen.Write(fName)
+                fOpen.Close()
+
+            Next c
+            log_err.Clear()
+        End If
+
+        '-- CHIUDO EVENTUALE CONN --
+        If var.tcp_handle > 0 Then
+
+            Call Invia_Dati(301, "ok")
+            SockLib.TerminateSession(var.tcp_handle)
+            var.tcp_handle = 0
+            Stato_Connessione = StatoConn_Enum.Disconnesso
+
+        End If
+
+        '-- CHIUDE GLI OGGETTI COMPONENTI --
+        Dim ckill As New funz_policy
+        ckill.killa_client()
+        ckill = Nothing
+
+    End Sub
+
+#End Region
+
+#Region "Pub_Load"
+
+    Private Sub load_Client()
+
+        Me.Cursor = Cursors.WaitCursor
+        If Not load_Processi() Then
+            Me.Close()
+            Exit Sub
+        End If
+        Call load_Versione()
+        Call load_Ini()
+        Call load_TestWeb()
+        Call load_WebPwd()
+        Call load_RegEdit()
+        Call load_BloccaOs()
+
+        'CANCELLO LA HISTORY
+        If Not isTest Then
+            Call load_Cancella_History(False)
+        End If
+
+        If var.tcp_srv_ip = "" Then
+            TopMost = False
+            Dim form_new As New Fr_Admin
+            form_new.FrHome = Me
+            form_new.ShowDialog()
+            TopMost = True
+        End If
+
+        If var.tcp_srv_ip = "" Then
+            Messaggio = Messaggi_Enum.Postazione_ErrConfig
+        Else
+            var.load = True
+            timer_conn = 1
+            Timer_Postazione.Enabled = True
+        End If
+        Me.Cursor = Cursors.Default
+
+    End Sub
+
+    Private Sub load_Kiosk()
+
+        Dim kNav As RegistryKey
+
+        Me.Cursor = Cursors.WaitCursor
+        If Not load_Processi() Then
+            Me.Close()
+            Exit Sub
+        End If
+        Call load_Versione()
+        Call load_Ini()
+        Call load_TestWeb()
+        Call load_WebPwd()
+        Call load_RegEdit()
+        Call load_BloccaOs()
+
+        'CANCELLO LA HISTORY
+        If Not isTest Then
+            Call load_Cancella_History(False)
+        End If
+
+        ' ASPETTO RITPOS.INAV
+        If System.IO.File.Exists(Application.StartupPath & "\ritpos.inav") Then
+            Dim fileReader As System.IO.StreamReader
+            Dim posizione As String
+            fileReader = File.OpenText(Application.StartupPath & "\ritpos.inav")
+            posizione = fileReader.ReadToEnd
+            fileReader.Close()
+            If IsNumeric(posizione) Then
+                Thread.Sleep(CDbl(posizione))
+            End If
+        End If
+
+        'PRENDI IP PC
+        var.tcp_srv_ip = Pc_Ip()
+        var.tcp_srv_porta = 0
+        var.pos_nome = NomePc()
+        var.tcp_srv_key = ""
+
+
+        If var.tcp_srv_ip = "" Then
+            TopMost = False
+            Dim form_new As New Fr_Admin
+            form_new.FrHome = Me
+            form_new.ShowDialog()
+            TopMost = True
+        End If
+
+        '-- SCIRVO LA CHIAVE NEL REGISTRO DI AVVIO AUTOMATICO
+        kNav = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run\", True)
+        kNav.SetValue("Internavclient", Application.StartupPath & "\internavclient.exe")
+        kNav.Close()
+
+        var.load = True
+        timer_conn = 1
+        Timer_Postazione.Enabled = True
+        Me.Cursor = Cursors.Default
+
+    End Sub
+
+    Public Function load_Processi() As Boolean
+        Dim processs() As System.Diagnostics.Process
+        processs = System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess().ProcessName)
+        For Each p As System.Diagnostics.Process In processs
+            If p.Id <> System.Diagnostics.Process.GetCurrentProcess().Id Then
+                If Not IsNothing(p) Then
+                    If MessageBox.Show("E' attualmente in esecuzione un'altro processo " & var.nomesw & ", Volete interromperlo?", var.nomesw, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.Yes Then
+                        p.Kill()
+                        Return True
+                    Else
+                        Return False
+                    End If
+                End If
+            End If
+        Next
+        Return True
+    End Function
+
+    Private Sub load_Versione()
+        L_Build.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Major & "."
+        L_Build.Text &= System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Minor & "."
+        L_Build.Text &= System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Build
+    End Sub
+
+    Private Sub load_Img()
+        var.aspetto_01 = ""
+        var.aspetto_02 = ""
+        var.aspetto_03 = ""
+        var.aspetto_04 = ""
+        var.aspetto_05 = ""
+        var.aspetto_06 = ""
+        var.aspetto_07 = ""
+        If System.IO.File.Exists(Application.StartupPath & "\internavclient.dll") Then
+            Dim fileReader As System.IO.StreamReader
+            Dim righe() As String
+            fileReader = File.OpenText(Application.StartupPath & "\internavclient.dll")
+            righe = Split(fileReader.ReadToEnd, vbTab & "divisione" & vbTab)
+            fileReader.Close()
+            If UBound(righe) >= 1 Then var.aspetto_01 = righe(0)
+            If UBound(righe) >= 2 Then var.aspetto_02 = righe(1)
+            If UBound(righe) >= 3 Then var.aspetto_03 = righe(2)
+            If UBound(righe) >= 4 Then var.aspetto_04 = righe(3)
+            If UBound(righe) >= 5 Then var.aspetto_05 = righe(4)
+            If UBound(righe) >= 6 Then var.aspetto_06 = righe(5)
+            If UBound(righe) >= 7 Then var.aspetto_07 = righe(6)
+            Call style_Aggiorna(False)
+        End If
+        Pan_Sfondo.Dock = DockStyle.Fill
+        Pan_WalletGarden.Dock = DockStyle.Fill
+        Me.Refresh()
+    End Sub
+
+    Private Sub load_Ini()
+        Call Carica(Me)
+    End Sub
+
+    Public Sub load_Style()
+
+        If var.style_col > 3 Or var.style_col < 0 Then var.style_col = sw_var.StyleCol_Enum.Blu
+        If var.style_pos > 2 Or var.style_pos < 0 Then var.style_pos = sw_var.StylePos_Enum.Destra
+        If var.style_nav > 2 Or var.style_nav < 0 Then var.style_nav = sw_var.StyleNav_Enum.Sopra
+        If var.style_wrk > 2 Or var.style_wrk < 0 Then var.style_wrk = sw_var.StyleFre_Enum.Image
+
+        Select Case var.style_pos
+            Case sw_var.StylePos_Enum.Destra
+                Pan_Menu.Dock = DockStyle.Right
+            Case sw_var.StylePos_Enum.Sinistra
+                Pan_Menu.Dock = DockStyle.Left
+        End Select
+
+        Select Case var.style_col
+            Case sw_var.StyleCol_Enum.Blu
+                L_Titolo_Prepagate.BackColor = System.Drawing.Color.MidnightBlue
+                Btn_Prepagate.BackColor = System.Drawing.Color.MidnightBlue
+                L_Titolo_Password.BackColor = System.Drawing.Color.MidnightBlue
+                Btn_Password.BackColor = System.Drawing.Color.MidnightBlue
+                Select Case var.style_pos
+                    Case sw_var.StylePos_Enum.Destra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(0)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(7)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(0)
+                        End If
+                    Case sw_var.StylePos_Enum.Sinistra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(1)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(7)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(1)
+                        End If
+                End Select
+            Case sw_var.StyleCol_Enum.Verde
+                L_Titolo_Prepagate.BackColor = System.Drawing.Color.DarkGreen
+                Btn_Prepagate.BackColor = System.Drawing.Color.DarkGreen
+                L_Titolo_Password.BackColor = System.Drawing.Color.DarkGreen
+                Btn_Password.BackColor = System.Drawing.Color.DarkGreen
+                Select Case var.style_pos
+                    Case sw_var.StylePos_Enum.Destra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(2)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(8)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(2)
+                        End If
+                    Case sw_var.StylePos_Enum.Sinistra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(3)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(8)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(3)
+                        End If
+                End Select
+            Case sw_var.StyleCol_Enum.Rosso
+                L_Titolo_Prepagate.BackColor = System.Drawing.Color.DarkRed
+                Btn_Prepagate.BackColor = System.Drawing.Color.DarkRed
+                L_Titolo_Password.BackColor = System.Drawing.Color.DarkRed
+                Btn_Password.BackColor = System.Drawing.Color.DarkRed
+                Select Case var.style_pos
+                    Case sw_var.StylePos_Enum.Destra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(4)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(10)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(4)
+                        End If
+                    Case sw_var.StylePos_Enum.Sinistra
+                        Pan_Menu.BackgroundImage = Img_SfondoMenu.Images(5)
+                        If var.interTitolo = "InterBiblioClient" Then
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(11)
+                        Else
+                            Pan_Menu_Top.BackgroundImage = Img_Menu_Top.Images(5)
+                        End If
+                End Select
+        End Select
+
+        Select Case var.style_wrk
+            Case sw_var.StyleFre_Enum.Image
+                Pan_Sfondo.Visible = True
+                Pan_WalletGarden.Visible = False
+            Case sw_var.StyleFre_Enum.WallPaper
+                Pan_Sfondo.Visible = False
+                Pan_WalletGarden.Visible = True
+                Call BrowseLink_Bet(var.aspetto_04)
+        End Select
+
+    End Sub
+
+    Private Sub load_TestWeb()
+        var.webok1 = False
+        ThreadLoad = New Thread(AddressOf load_TestWeb1)
+        ThreadLoad.Start()
+        Dim i As Integer = 0
+        Do Until var.webok1
+            Thread.Sleep(1000)
+            i += 1
+            If i = 10 Then
+                If IsNothing(ThreadLoad) Then Exit Do
+                ThreadLoad.Abort()
+                ThreadLoad = Nothing
+                GoTo exitsub
+            End If
+        Loop
+exitsub:
+    End Sub
+
+    Private Sub load_TestWeb1()
+        Dim html As String
+        html = funz_html.Leggi(var.websrv1 & "internavlive.asp")
+        var.webok1 = True
+    End Sub
+
+    Private Sub load_WebPwd()
+        Dim html As String
+        If var.webok1 Then
+            html = funz_html.Leggi(var.websrv1 & "internav_pwd.asp?x=sblok")
+            If Mid(html, 1, 2) = "ok" Then var.pwd_web = Mid(html, 3)
+        End If
+    End Sub
+
+    Private Sub load_RegEdit()
+        Dim kNav As RegistryKey
+        Dim ksw As RegistryKey
+        kNav = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\", True)
+        ksw = kNav.OpenSubKey("Internet Explorer\Restrictions")
+        If IsNothing(ksw) Then ksw = kNav.CreateSubKey("Internet Explorer\Restrictions")
+        ksw.Close()
+        kNav.Close()
+        kNav = Registry.LocalMachine.OpenSubKey("Software\Policies\Microsoft\", True)
+        ksw = kNav.OpenSubKey("Internet Explorer\Restrictions")
+        If IsNothing(ksw) Then ksw = kNav.CreateSubKey("Internet Explorer\Restrictions")
+        ksw.Close()
+        kNav.Close()
+
+    End Sub
+
+    Private Sub load_BloccaOs()
+        If isTest Then Exit Sub
+        Call funz_policy.MouseReset()
+        Call policy.RegEdit_CtrlAltDel(True, "")
+        Call HookKeyboard()
+        Call funz_policy.Internet_Blocca()
+        Call funz_policy.Desktop_Hide()
+        Call funz_policy.Taskbar_Hide()
+        Call funz_policy.MouseReset()
+    End Sub
+
+    Public Sub Close_SbloccaOs()
+        If isTest Then Exit Sub
+        Call policy.RegEdit_CtrlAltDel(False, var.aspetto_01)
+        Call UnhookKeyboard()
+        Call policy.Aggiorna_Explorer()
+    End Sub
+
+    Public Sub load_Cancella_History(ByVal endnav As Boolean)
+        Messaggio = Messaggi_Enum.Postazione_CancellaHostory
+        Me.Refresh()
+        Call Delete_ALL(False)
+        If endnav Then
+            Stato_Connessione = StatoConn_Enum.Connesso
+            Messaggio = Messaggi_Enum.Postazione_Libera
+        End If
+    End Sub
+
+#End Region
+
+#Region "Pub_Socket"
+
+    Private Sub SockLib_Enter(sender As Object, e As System.EventArgs) Handles SockLib.Enter
+    End Sub
+
+    Private Sub SockLib_OnPacketReceived(ByVal sender As Object, ByVal e As AxbsSocketLibrary.IBSSockLibXEvents_OnPacketReceivedEvent) Handles SockLib.OnPacketReceived
+        Dim azione As Integer = SockLib.GetRcvdCmnd(e.aHandle)
+        If azione = 302 Then ' Bytes
+            Dim bytes() As Byte = SockLib.BytesFromBuffer(e.aHandle)
+            Call Ricezione_Bytes(azione, bytes)
+        Else ' String
+            Dim dati As String = SockLib.TextFromBuffer(e.aHandle)
+            Call Ricezione_Dati(azione, dati)
+        End If
+    End Sub
+
+    Private Sub SockLib_OnSessionClosed(ByVal sender As Object, ByVal e As AxbsSocketLibrary.IBSSockLibXEvents_OnSessionClosedEvent) Handles SockLib.OnSessionClosed
+        Stato_Connessione = StatoConn_Enum.Disconnesso
+        Messaggio = Messaggi_Enum.Postazione_NonCollegata
+        Pan_Menu.Visible = False
+        Pan_WalletGarden.Visible = False
+        Pan_Gettoniera.Visible = False
+        Timer_Gettoniera.Enabled = False
+        Pan_Sfondo.Visible = True
+        Dim r As New Random()
+        timer_conn = r.Next(30)
+    End Sub
+
+    Private Sub SockLib_OnSessionCreated(ByVal sender As Object, ByVal e As AxbsSocketLibrary.IBSSockLibXEvents_OnSessionCreatedEvent) Handles SockLib.OnSessionCreated
+    End Sub
+
+    Private Sub SockLib_OnSessionInvoked(ByVal sender As Object, ByVal e As AxbsSocketLibrary.IBSSockLibXEvents_OnSessionInvokedEvent) Handles SockLib.OnSessionInvoked
+    End Sub
+
+    Private Sub SockLib_OnSessionRejected(ByVal sender As Object, ByVal e As AxbsSocketLibrary.IBSSockLibXEvents_OnSessionRejectedEvent) Handles SockLib.OnSessionRejected
+    End Sub
+
+#End Region
+
+#Region "STAMPA"
+    Public Sub stampa_azzera_pagine()
+        pagine_tot = var.stampa_pages
+        copie_tot = var.stampa_tot
+        copie_inviate = 0
+        pagine_inviate = 0
+    End Sub
+    Public Sub stampa_avanza()
+        Dim imager As funz_img
+        Dim nome As String = ""
+        Dim directory As String = ""
+        imager = New funz_img
+
+        If copie_inviate >= copie_tot Then Exit Sub
+
+        If pagine_inviate < pagine_tot Then
+            pagine_inviate += 1
+        Else
+            copie_inviate += 1
+        End If
+
+    End Sub
+    Public Function ConvertBytesToMemoryStream(ByVal ImageData As Byte()) As MemoryStream
+
+        Try
+
+            If IsNothing(ImageData) Then
+                Return Nothing
+            End If
+
+            Return New MemoryStream(ImageData)
+
+        Catch Ex As Exception
+
+            Return Nothing
+
+        End Try
+
+    End Function
+    Public Function ConvertImageFiletoMemoryStream(ByVal ImageFilePath As String) As MemoryStream
+        Return ConvertBytesToMemoryStream(ConvertImageFiletoBytes(ImageFilePath))
+    End Function
+    Public Function ConvertImageFiletoBytes(ByVal ImageFilePath As String) As Byte()
+
+        Dim _ImageBytes() As Byte = Nothing
+
+        If Not File.Exists(ImageFilePath) Then
+            Throw New ArgumentNullException("Image File Name Cannot be Null or Empty", "ImageFilePath")
+        End If
+
+        Try
+
+            Dim _FileInfo As New System.IO.FileInfo(ImageFilePath)
+
+            Dim _FileSize As Long = _FileInfo.Length
+
+            Dim _FileStream As New System.IO.FileStream(ImageFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+
+            Dim _BinaryReader As New System.IO.BinaryReader(_FileStream)
+
+            _ImageBytes = _BinaryReader.ReadBytes(Convert.ToInt32(_FileSize))
+
+            _FileInfo = Nothing
+            _FileSize = 0
+            _FileStream.Close()
+            _BinaryReader.Close()
+
+            Return _ImageBytes
+
+        Catch Ex As Exception
+            Return Nothing
+        End Try
+
+    End Function
+#End Region
+
+#Region "Pub_Ricezione"
+
+    Public Sub Ricezione_Bytes(ByVal azione As Integer, ByVal bytes() As Byte)
+        Stato_Connessione = StatoConn_Enum.Connesso
+        Pan_Menu.Visible = False
+        Pan_WalletGarden.Visible = False
+        Pan_Sfondo.Visible = True
+
+        Messaggio = Messaggi_Enum.Postazione_Aggiornamento
+        If File.Exists(Application.StartupPath & "\client.agg") Then
+            File.Delete(Application.StartupPath & "\client.agg")
+        End If
+        Dim fs As FileStream = New FileStream(Application.StartupPath & "\client.agg", FileMode.Create)
+        fs.Write(bytes, 0, bytes.Length)
+        fs.Close()
+
+        If Not File.Exists(Application.StartupPath & "\InterNavClientAgg.agg") Then
+
+            Dim cliAggName As String
+            Dim cliAggStream As Stream
+            Dim cliAggBytes() As Byte
+            Dim cliAggFs As FileStream
+
+            cliAggName = System.Reflection.Assembly.GetExecutingAssembly().GetName.Name.ToString()
+            cliAggStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(cliAggName & ".InterNavClientAgg.agg")
+
+            cliAggBytes = New [Byte](cliAggStream.Length) {}
+            cliAggStream.Read(cliAggBytes, 0, cliAggStream.Length)
+
+            cliAggFs = New FileStream(Application.StartupPath & "\InterNavClientAgg.exe", FileMode.Create)
+            cliAggFs.Write(cliAggBytes, 0, cliAggBytes.Length)
+            cliAggFs.Close()
+
+        End If
+
+        Shell(Application.StartupPath & "\InterNavClientAgg.exe")
+        Stato_Connessione = StatoConn_Enum.Disconnesso
+        Invia_Dati(301, "ok")
+        fai_close = 1
+    End Sub
+
+    Public Sub Invia_Dati(ByVal codice As Integer, ByVal dati As String)
+        Try
+            SockLib.TextToBuffer(var.tcp_handle, dati)
+            SockLib.SendPacket(var.tcp_handle, codice)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Pub_Pagamenti"
+
+    Private Sub ViewNewCli()
+        Dim frm_new As New Fr_Cliente_Tipo
+        frm_new.FrHome = Me
+        frm_new.TopMost = True
+        frm_new.Show()
+    End Sub
+
+#End Region
+
+End Class

@@ -66,7 +66,7 @@ Partial Public Class Fr_Home
 
         '...................................................
         var.load = False
-        Call FixFPU()
+        Call funz_sc.FixFPU()
         Pan_Sfondo.Dock = DockStyle.Fill
         Call load_Img()
         '...................................................
@@ -620,6 +620,171 @@ exitsub:
         Stato_Connessione = StatoConn_Enum.Disconnesso
         Invia_Dati(301, "ok")
         fai_close = 1
+    End Sub
+
+    ''' <summary>
+    ''' The server's commands (shared/protocol.md): each calls what the station already holds.
+    ''' </summary>
+    Public Sub Ricezione_Dati(ByVal azione As Integer, ByVal dati As String)
+        Dim campi() As String = Split(dati, vbTab)
+        If UBound(campi) < 13 Then ReDim Preserve campi(13)
+        Select Case azione
+            Case 100 ' connessione accettata
+                Stato_Connessione = StatoConn_Enum.Connesso
+                timer_conn = 0
+                timer_ping = Now
+                Messaggio = Messaggi_Enum.Postazione_inConnessione
+                If Len(dati) = 14 And IsNumeric(dati) Then
+                    Dim ora As New SYSTEMTIME
+                    ora.year = Mid(dati, 1, 4) : ora.month = Mid(dati, 5, 2) : ora.day = Mid(dati, 7, 2)
+                    ora.hour = Mid(dati, 9, 2) : ora.minute = Mid(dati, 11, 2) : ora.second = Mid(dati, 13, 2)
+                    SetLocalTime(ora)
+                End If
+                Invia_Dati(100, var.pos_nome & vbTab & L_Build.Text & vbTab & Pc_Ip())
+                Pan_Menu.Visible = True
+                If var.gettoniera > "" Then
+                    Pan_Gettoniera.Visible = True
+                    Timer_Gettoniera.Enabled = True
+                End If
+                load_Style()
+                Messaggio = Messaggi_Enum.Postazione_Libera
+            Case 101 ' ping
+                timer_ping = Now
+            Case 102 ' connessione rifiutata
+                Stato_Connessione = StatoConn_Enum.Rifiutato
+                Messaggio = Messaggi_Enum.Postazione_Rifiutata
+                SockLib.TerminateSession(var.tcp_handle)
+                var.tcp_handle = 0
+            Case 110 ' aspetto
+                Dim blocchi() As String = Split(dati, vbTab & "divisione" & vbTab)
+                ReDim Preserve blocchi(6)
+                var.aspetto_01 = blocchi(0) : var.aspetto_02 = blocchi(1) : var.aspetto_03 = blocchi(2)
+                var.aspetto_04 = blocchi(3) : var.aspetto_05 = blocchi(4) : var.aspetto_06 = blocchi(5)
+                var.aspetto_07 = blocchi(6)
+                style_Aggiorna(True)
+            Case 111 ' impostazione: nome TAB valore
+                Dim valore As String = Mid(dati, Len(campi(0)) + 2)
+                Select Case campi(0)
+                    Case "aspetto_08" : var.aspetto_08 = valore
+                    Case "aspetto_12" : var.aspetto_12 = valore
+                    Case "aspetto_13" : var.aspetto_13 = valore
+                    Case "Scommesse_txt" : var.Scommesse_txt = valore
+                    Case "messaggio_logout" : var.messaggio_logout = valore
+                    Case "processo_client" : var.processo_client = valore
+                    Case "wifi_nas" : var.wifi_nas = valore
+                    Case "pwd_sblocco" : var.pwd_sblocco = valore
+                    Case "pwd_dati" : var.pwd_dati = valore
+                    Case "pwd_web" : var.pwd_web = valore
+                End Select
+                If Mid(campi(0), 1, 4) = "pwd_" Then SalvaIni(Me)
+            Case 120 ' messaggio dell'operatore
+                If Stato_Connessione = StatoConn_Enum.Manutenzione And Not IsNothing(Man01) Then
+                    Man01.View_Messaggio(dati)
+                Else
+                    Dim msg As New Fr_Messaggio2
+                    msg.L_Messaggio.Text = dati
+                    msg.TopMost = True
+                    msg.Show()
+                End If
+            Case 130 ' logout
+                If Not IsNothing(Nav01) Then Nav01.LogOut()
+            Case 131
+                funz_make.Manutenzone_Go(Me)
+            Case 132
+                funz_make.Manutenzone_End(Me)
+            Case 140
+                fai_close = 1
+            Case 141, 142
+                Stato_Connessione = If(azione = 141, StatoConn_Enum.Reboot, StatoConn_Enum.Chiusura)
+                Close_SbloccaOs()
+                WindowsController.ExitWindows(If(azione = 141, RestartOptions.Reboot, RestartOptions.ShutDown), True)
+            Case 143
+                load_Cancella_History(True)
+            Case 150 ' siti di scommesse
+                var.Scommesse_txt = dati
+                Pan_Sfondo.Visible = False
+                Pan_WalletGarden.Visible = True
+                Btn_Scommetti.Visible = True
+                BrowseLink_Bet_Elraren()
+            Case 151
+                Make_Logout()
+            Case 200, 240 ' login accettato
+                var.Cliente_TipoId = Val(campi(0))
+                var.Cliente_TipoLogin = Val(campi(1))
+                var.Cliente_Nome = campi(2)
+                var.Cliente_Cognome = campi(3)
+                var.Cliente_Saldo = Val(Replace(campi(4), ",", "."))
+                var.Cliente_Residuo = campi(5)
+                var.Cliente_Sicurezza = campi(6)
+                var.Cliente_Software_Tipo = campi(7)
+                var.Cliente_Software_Txt = campi(8)
+                var.prezzo_stampante = campi(9)
+                var.Cliente_a_debito = campi(10)
+                log_movid = Val(campi(11))
+                log_tipoid = var.Cliente_TipoId
+                log_tipologin = var.Cliente_TipoLogin
+                log_ip = Pc_Ip()
+                var.client_in_uso = True
+                Messaggio = If(cod_prepagata > "", Messaggi_Enum.Navigazione_Prepagata, Messaggi_Enum.Navigazione_Cliente)
+                Dim reinvia As Boolean = Not IsNothing(Nav01)
+                If azione = 200 Then
+                    funz_make.Navigazione_Go(Me, reinvia)
+                Else
+                    funz_make.Navigazione_Go_wifi(Me, reinvia, "ciao")
+                End If
+                Nav01.load_Printer()
+            Case 201 ' login rifiutato
+                Messaggio = Val(campi(0))
+                If Messaggio = Messaggi_Enum.Cliente_NoCredito Then
+                    FrRic = New Fr_Ricarica
+                    FrRic.FrHome = Me
+                    FrRic.id_cliente = Val(campi(1))
+                    FrRic.txt = If(SmartCard_tx > "", SmartCard_tx, "uid" & vbTab & UidPwd_tx)
+                    FrRic.Show()
+                ElseIf Messaggio = Messaggi_Enum.Cliente_Nuovo Then
+                    Me.Invoke(New VisualizzaNuovoCliente(AddressOf ViewNewCli))
+                End If
+            Case 209 ' saldo [TAB residuo]
+                If Not IsNothing(Nav01) Then Nav01.L_Saldo.Text = campi(0)
+                If campi(1) > "" Then
+                    var.Cliente_Residuo = campi(1)
+                    funz_make.Residuo(Me, 1)
+                End If
+            Case 215 ' login gettoniera
+                var.Gettoniera_TipoId = Val(campi(0))
+                var.Gettoniera_TipoLogin = Val(campi(1))
+                var.Gettoniera_Nome = campi(2)
+                var.Gettoniera_Cognome = campi(3)
+                var.Gettoniera_Saldo = Val(campi(4))
+                L_Gettoniere_Nome.Text = var.Gettoniera_Nome & " " & var.Gettoniera_Cognome
+                L_Gettoniera_Credito.Text = FormatNumber(var.Gettoniera_Saldo / 100, 2)
+                Pan_Gettoniera_Login.Visible = False
+                L_Gettoniera_No.Visible = False
+                Pan_Gettoniera_Credito.Visible = True
+            Case 217 ' credito gettoniera
+                var.Gettoniera_Saldo = Val(dati)
+                L_Gettoniera_Credito.Text = FormatNumber(var.Gettoniera_Saldo / 100, 2)
+            Case 219 ' password provvisoria
+                Dim pwd As New Fr_Cambia_Pwd
+                pwd.Fr_Home = Me
+                pwd.ClienteId = var.Cliente_TipoId
+                pwd.ShowDialog()
+            Case 161 ' stampanti, una a riga
+                If IsNothing(Nav01) Then Exit Sub
+                Nav01.Pan_Printer_2.Controls.Clear()
+                For Each nome As String In Split(Replace(dati, vbCr, ""), vbLf)
+                    If nome.Trim = "" Then Continue For
+                    Dim stampante As New uc_printer
+                    stampante.pPrinter.DeviceName = nome.Trim
+                    stampante.Dock = DockStyle.Top
+                    Nav01.Pan_Printer_2.Controls.Add(stampante)
+                Next
+                Nav01.timer_extra.Enabled = True
+            Case 504
+                var.credito_cliente = dati
+            Case 507
+                var.saldo_prepagata = dati
+        End Select
     End Sub
 
     Public Sub Invia_Dati(ByVal codice As Integer, ByVal dati As String)

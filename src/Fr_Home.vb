@@ -42,7 +42,7 @@ Inherits System.Windows.Forms.Form
 
 	'Windows Form Designer generated code 
 	Public Sub New()
-		' Field initializers, including the Fr_Conferma_Stampa and Fr_Pos_NonConn instances, run
+		' Field initializers, including the Fr_Controllo_Stampa and Fr_Pos_NonConn instances, run
 		' after MyBase.New and before InitializeComponent.
 		MyBase.New()
 
@@ -242,7 +242,7 @@ Inherits System.Windows.Forms.Form
     ''' Unlike the forms above, these two are created together with this form and exist from
     ''' construction on.
     ''' </summary>
-    Public Fr_Stampa As New Fr_Conferma_Stampa
+    Public Fr_Stampa As New Fr_Controllo_Stampa
     Public Fr_NonConn As New Fr_Pos_NonConn
 
     ''' <summary>

@@ -456,7 +456,7 @@ Public Class FxButton
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
 
-        Dim xbmp As New Bitmap(Width, Height, PixelFormat.Format24bppRgb)
+        Dim xbmp As New Bitmap(Width, Height, PixelFormat.Format32bppArgb)
         Dim g As Graphics = Graphics.FromImage(xbmp)
         ' Pixels outside the rounded outline are never painted by the later steps, so the corners
         ' keep this BackColor.

@@ -340,10 +340,10 @@ Public Class FxPanel
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
-        ' All drawing goes into an off-screen 24-bit bitmap of the current size, which is copied
+        ' All drawing goes into an off-screen 32-bit bitmap of the current size, which is copied
         ' to the screen in one DrawImage call, so partial layers never show. The layer order below
         ' (background, title bar, title text, border) keeps the borders on top.
-        Dim myImage As New Bitmap(Width, Height, PixelFormat.Format24bppRgb)
+        Dim myImage As New Bitmap(Width, Height, PixelFormat.Format32bppArgb)
         Dim g As Graphics = Graphics.FromImage(myImage)
 
         ' Clearing with BackColor gives the plain background that remains when Gradient_Mode is
@@ -366,7 +366,7 @@ Public Class FxPanel
             Disegna_Bordo(g, Width, Height)
         End If
 
-        Dim xt As Double = Timer
+        Dim xt As Double = DateAndTime.Timer
 
         '**DESCR: stampa su form
         e.Graphics.DrawImage(myImage, New Rectangle(0, 0, Width, Height), 0, 0, Width, Height, GraphicsUnit.Pixel)

@@ -45,6 +45,7 @@ Public Class funz_client_ini
                     key = Left(SRiga(l), pos - 1)
 
                     If key = "serverip" Then Fr.var.tcp_srv_ip = Mid(SRiga(l), pos + 1)
+                    If key = "websrv" Then Fr.var.websrv1 = Mid(SRiga(l), pos + 1)
                     If key = "serverport" Then
                         ' A non-numeric port leaves the value at 0, which SalvaIni then omits.
                         If IsNumeric(Mid(SRiga(l), pos + 1)) Then
@@ -120,6 +121,7 @@ Public Class funz_client_ini
 
         sb.Append("[Connessione]" + vbCrLf)
         sb.Append("serverip=" + Fr.var.tcp_srv_ip + vbCrLf)
+        If Fr.var.websrv1 > "" Then sb.Append("websrv=" + Fr.var.websrv1 + vbCrLf)
         ' Port 0 is omitted; on reload Carica resets the port to 0 anyway.
         If Fr.var.tcp_srv_porta > 0 Then sb.Append("serverport=" + CType(Fr.var.tcp_srv_porta, String) + vbCrLf)
         ' The "kkey" prefix is encrypted together with the key; Carica strips those first four
@@ -129,8 +131,8 @@ Public Class funz_client_ini
         sb.Append(vbCrLf)
 
         sb.Append("[Personalizzazioni]" + vbCrLf)
-        If Fr.var.aspetto_01 > "" Then sb.Append("accesso=" + funz_txt.EncryptString128Bit(Fr.var.aspetto_01, funz_txt.TipoCri.Reg_File) + vbCrLf)
-        If Fr.var.aspetto_02 > "" Then sb.Append("aspetto=" + funz_txt.EncryptString128Bit(Fr.var.aspetto_02, funz_txt.TipoCri.Reg_File) + vbCrLf)
+        If Fr.var.aspetto_01 > "" Then sb.Append("aspetto=" + funz_txt.EncryptString128Bit(Fr.var.aspetto_01, funz_txt.TipoCri.Reg_File) + vbCrLf)
+        If Fr.var.aspetto_02 > "" Then sb.Append("accesso=" + funz_txt.EncryptString128Bit(Fr.var.aspetto_02, funz_txt.TipoCri.Reg_File) + vbCrLf)
         If Fr.var.aspetto_03 > "" Then sb.Append("descrizioni=" + funz_txt.EncryptString128Bit(Fr.var.aspetto_03, funz_txt.TipoCri.Reg_File) + vbCrLf)
 
         sb.Append(vbCrLf)

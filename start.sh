@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# Builds and starts the station here: the native stand-in beside the exe, the Mono registry keys
+# of the host, testclient.7 (test mode), then the client under Mono on $DISPLAY (or xvfb-run).
+# Arguments are passed to the client (a print job INI, say).
+set -e
+root="$(cd "$(dirname "$0")" && pwd)"
+out="$root/src/bin/Debug/net48"
+dotnet build "$root/src/InterNavClient.vbproj" -nologo -v q -clp:ErrorsOnly
+gcc -shared -fPIC -o "$out/libinternavstub.so" "$root/stubs/native/internavstub.c"
+bash "$root/stubs/host.sh"
+touch "$out/testclient.7"
+export MONO_IOMAP=all INTERNAV_DEVICES="${INTERNAV_DEVICES:-$out/devices}"
+mkdir -p "$INTERNAV_DEVICES"
+cd "$out"
+if [ -n "$DISPLAY" ]; then
+  exec mono InterNavClient.exe "$@"
+else
+  exec xvfb-run -a -s "-screen 0 1024x768x24" mono InterNavClient.exe "$@"
+fi

@@ -1,0 +1,37 @@
+''' <summary>Job 1: starting the station.</summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_ShowsStatusLineAndVersion()
+        Dim home As Fr_Home = Avvia(Ini(PortaLibera()))
+        Attendi(Function() home.L_Messaggio.Text.StartsWith("Connessione al Server"))
+        Assert.True(home.isTest)
+        Assert.Equal("1.0.0", home.L_Build.Text)
+        Assert.False(home.Pan_Menu.Visible)
+        Chiudi(home)
+    End Sub
+
+    <Fact>
+    Public Sub SecondInstance_AsksToStopTheFirst()
+        ' A process that bears this program's process name stands for the first instance.
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "secondinstance")
+        Directory.CreateDirectory(cartella)
+        Dim nome As String = Path.Combine(cartella, Process.GetCurrentProcess().ProcessName)
+        File.Copy("/bin/sleep", nome, True)
+        Dim primo As Process = Process.Start(nome, "60")
+        Dim home As Fr_Home = Ferma()
+        Try
+            Rispondi(DialogResult.No)
+            Assert.False(home.load_Processi())
+            Assert.StartsWith("E' attualmente in esecuzione un'altro processo InterNavClient", Messaggi(0))
+            Assert.False(primo.HasExited)
+            Rispondi(DialogResult.Yes)
+            Assert.True(home.load_Processi())
+            Assert.True(primo.WaitForExit(5000))
+        Finally
+            If Not primo.HasExited Then primo.Kill()
+            Chiudi(home)
+        End Try
+    End Sub
+
+End Class

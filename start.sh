@@ -1,11 +1,14 @@
 #!/usr/bin/env bash
-# Builds and starts the station here: the native stand-in beside the exe, the Mono registry keys
+# Builds and starts the station here: the native stand-in and the updater beside the exe, the Mono registry keys
 # of the host, testclient.7 (test mode), then the client under Mono on $DISPLAY (or xvfb-run).
 # Arguments are passed to the client (a print job INI, say).
 set -e
 root="$(cd "$(dirname "$0")" && pwd)"
 out="$root/src/bin/Debug/net48"
 dotnet build "$root/src/InterNavClient.vbproj" -nologo -v q -clp:ErrorsOnly
+dotnet build "$root/stubs/agg/InterNavClientAgg.vbproj" -nologo -v q -clp:ErrorsOnly
+cp "$root/stubs/agg/bin/Debug/net48/InterNavClientAgg.exe" "$out/"
+touch "$out/InterNavClientAgg.agg"
 gcc -shared -fPIC -o "$out/libinternavstub.so" "$root/stubs/native/internavstub.c"
 bash "$root/stubs/host.sh"
 touch "$out/testclient.7"

@@ -8,11 +8,13 @@ Imports System.Threading
 Module Aggiorna
 
     Sub Main()
-        Dim cartella As String = AppDomain.CurrentDomain.BaseDirectory
-        ' The client is this process's parent (field 4 of /proc/self/stat).
-        Dim padre As String = File.ReadAllText("/proc/self/stat").Split(")"c)(1).Trim().Split(" "c)(1)
+        ' The client starts it by a Windows path: its folder is what stands before the last \ or /.
+        Dim cartella As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location.Replace("\", "/"))
+        ' The client is this process's parent; it has ended when its entry is gone or left as a
+        ' zombie (state Z).
+        Dim padre As String = Stato("self")(1)
         Dim fine As Date = Now.AddSeconds(60)
-        Do While Directory.Exists("/proc/" & padre) AndAlso Now < fine
+        Do While Now < fine AndAlso Stato(padre)(0) <> "Z"
             Thread.Sleep(200)
         Loop
         Dim nuovo As String = Path.Combine(cartella, "client.agg")
@@ -22,5 +24,14 @@ Module Aggiorna
         Console.WriteLine("InterNavClientAgg: client updated, starting it again")
         Process.Start(New ProcessStartInfo("mono", "InterNavClient.exe") With {.WorkingDirectory = cartella, .UseShellExecute = False})
     End Sub
+
+    ''' <summary>State and parent of a process (fields 3 and 4 of /proc/PID/stat).</summary>
+    Private Function Stato(ByVal pid As String) As String()
+        Try
+            Return File.ReadAllText("/proc/" & pid & "/stat").Split(")"c)(1).Trim().Split(" "c)
+        Catch ex As IOException
+            Return New String() {"Z", ""}
+        End Try
+    End Function
 
 End Module

@@ -42,11 +42,11 @@ Module Ui
     ''' <summary>Pumps the messages until condizione holds; fails after ms.</summary>
     Sub Attendi(ByVal condizione As Func(Of Boolean), Optional ByVal ms As Integer = 15000)
         Dim fine As Date = Now.AddMilliseconds(ms)
-        Do Until condizione() OrElse Now > fine
+        Do Until condizione()
+            Assert.True(Now < fine, "condition not met in time")
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
-        Assert.True(condizione(), "condition not met in time")
     End Sub
 
     ''' <summary>The station as Main starts it, with ini (Nothing: no ini file) beside the exe.</summary>
@@ -55,6 +55,8 @@ Module Ui
         File.Delete(percorso)
         File.Delete(Path.Combine(Application.StartupPath, "internavclient.dll"))
         If ini IsNot Nothing Then File.WriteAllText(percorso, ini)
+        ' The socket stand-in raises its events through the thread's context, as on the UI thread.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim home As New Fr_Home
         home.Show()
         Return home

@@ -101,7 +101,11 @@ Module Server
             Dim aspetto As String = Testo("aspetto.txt")
             If aspetto <> "" Then Invia(s, 110, String.Join(vbTab & "divisione" & vbTab, aspetto.Replace(vbCr, "").Split(CChar(vbLf))))
             For Each r As String() In Righe("impostazioni.txt")
-                Invia(s, 111, r(0) & vbTab & r(1).Replace("\t", vbTab).Replace("\n", vbCrLf))
+                Dim valore As String = r(1).Replace("\t", vbTab).Replace("\n", vbCrLf)
+                ' The station keeps its unlock and data passwords as ciphers (the data one after a flag).
+                If r(0) = "pwd_sblocco" Then valore = EncryptString128Bit(valore, TipoCri.Pwd)
+                If r(0) = "pwd_dati" Then valore = "S" & EncryptString128Bit(valore, TipoCri.Pwd)
+                Invia(s, 111, r(0) & vbTab & valore)
             Next
             Dim br As New BinaryReader(s.Client.GetStream())
             Do

@@ -12,7 +12,7 @@ touch "$out/InterNavClientAgg.agg"
 gcc -shared -fPIC -o "$out/libinternavstub.so" "$root/stubs/native/internavstub.c"
 bash "$root/stubs/host.sh"
 touch "$out/testclient.7"
-export MONO_IOMAP=all INTERNAV_DEVICES="${INTERNAV_DEVICES:-$out/devices}"
+export LANG=it_IT.UTF-8 MONO_IOMAP=all INTERNAV_DEVICES="${INTERNAV_DEVICES:-$out/devices}"
 mkdir -p "$INTERNAV_DEVICES"
 cd "$out"
 if [ -n "$DISPLAY" ]; then

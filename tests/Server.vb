@@ -30,6 +30,15 @@ Public Class Server
         Return home
     End Function
 
+    ''' <summary>Logs Mario in by user and password; the server accepts with 200.</summary>
+    Public Sub Entra(ByVal home As Fr_Home)
+        home.T_Uid.Text = "mario" : home.T_Pwd.Text = "mario1"
+        home.Btn_Password.PerformClick()
+        Ricevi(201)
+        Invia(200, LoginTests.Mario)
+        Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
+    End Sub
+
     ''' <summary>Waits for the station to connect.</summary>
     Public Sub Accetta()
         Attendi(Function() ascolto.Pending())

@@ -10,7 +10,7 @@ packages="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //
 cp -n "$packages/xunit.runner.console/2.9.3/tools/net472/"* "$out/"
 touch "$out/testclient.7"
 cd "$out"
-export MONO_IOMAP=all INTERNAV_DEVICES="$out/devices"
+export MONO_IOMAP=all INTERNAV_DEVICES="$out/devices" LANG=it_IT.UTF-8
 set +e
 xvfb-run -a -s "-screen 0 1024x768x24" mono xunit.console.exe InterNavClient.Tests.dll -parallel none -noshadow "$@" | tee run.log
 status=${PIPESTATUS[0]}

@@ -19,6 +19,10 @@ Public Class LoginTests
             Assert.Equal("ciao", s.Ricevi(250))
             s.Ricevi(161)
             Assert.Equal(7, home.log_movid)
+            Dim barra As Fr_Nav_01 = home.Nav01
+            s.Invia(200, Mario)
+            Assert.Equal("ciao", s.Ricevi(250))
+            Assert.Same(barra, home.Nav01)
             Chiudi(home)
         End Using
     End Sub

@@ -13,6 +13,8 @@ Public Class SessionTests
             s.Invia(209, "12,50" & vbTab & Now.AddSeconds(20 * 60).ToString("yyyyMMddHHmmss") & Now.ToString("yyyyMMddHHmmss"))
             Attendi(Function() home.Nav01.L_Saldo.Text = "12,50")
             Assert.Matches("^0h 20'$", home.Nav01.L_timeFine.Text)
+            File.WriteAllText(Path.Combine(Application.StartupPath, "invia.inav"), "sito visitato")
+            Assert.Equal("sito visitato", s.Ricevi(262))
             Chiudi(home)
         End Using
     End Sub

@@ -84,8 +84,11 @@ Module Ui
         Return porta
     End Function
 
+    ''' <summary>Closes the station and the bars it left open, whose timers would go on.</summary>
     Sub Chiudi(ByVal home As Fr_Home)
         Risponditore.Stop()
+        If home.Nav01 IsNot Nothing Then home.Nav01.Dispose()
+        If home.Man01 IsNot Nothing Then home.Man01.Dispose()
         home.Close()
         Application.DoEvents()
     End Sub

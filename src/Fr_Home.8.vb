@@ -91,43 +91,43 @@ Public Delegate Sub VisualizzaNuovoCliente()
         Dim RetInp As String
 
         Tpagam = &H379
-        ' The reading is turned into a string so it can be matched against the string cases below.
+        ' The reading is turned into a string so it can be matched against the coin codes below.
         RetInp = CStr(Inp(port_status))
         '**************************************************************
         'stato gettoniera: finchè non legge vale fino all'ultimo letto
         '**************************************************************
         Select Case RetInp
             'accesa stampa
-            Case "79"
+            Case get_200
                 If gett_stato <> RetInp Then
                     ' Record layout: TipoLogin, amount code, TipoId and the encrypted card string,
                     ' each ending in a tab. The whole record is encrypted with TipoCri.Reg_File
                     ' and sent as message 217.
                     Invia_Dati(217, EncryptString128Bit(CStr(var.Gettoniera_TipoLogin) & vbTab & "200" & vbTab & CStr(var.Gettoniera_TipoId) & vbTab & SmartCard_tx & vbTab, TipoCri.Reg_File))
                 End If
-            Case "95"
+            Case get_100
                 'accesa connessione
                 If gett_stato <> RetInp Then
                     Invia_Dati(217, EncryptString128Bit(CStr(var.Gettoniera_TipoLogin) & vbTab & "100" & vbTab & CStr(var.Gettoniera_TipoId) & vbTab & SmartCard_tx & vbTab, TipoCri.Reg_File))
                 End If
-            Case "239"
+            Case get_050
                 'accesa 0-5
                 If gett_stato <> RetInp Then
                     Invia_Dati(217, EncryptString128Bit(CStr(var.Gettoniera_TipoLogin) & vbTab & "50" & vbTab & CStr(var.Gettoniera_TipoId) & vbTab & SmartCard_tx & vbTab, TipoCri.Reg_File))
                 End If
-            Case "255"
+            Case get_020
                 'accesa 0-1
                 If gett_stato <> RetInp Then
                     Invia_Dati(217, EncryptString128Bit(CStr(var.Gettoniera_TipoLogin) & vbTab & "20" & vbTab & CStr(var.Gettoniera_TipoId) & vbTab & SmartCard_tx & vbTab, TipoCri.Reg_File))
                 End If
-            Case "111"
+            Case get_010
                 'accesa 0-2
                 If gett_stato <> RetInp Then
                     Invia_Dati(217, EncryptString128Bit(CStr(var.Gettoniera_TipoLogin) & vbTab & "10" & vbTab & CStr(var.Gettoniera_TipoId) & vbTab & SmartCard_tx & vbTab, TipoCri.Reg_File))
                 End If
             ' No record is sent here or in Case Else, but gett_stato still updates below. So, for
-            ' example, a reading of 79, then 127, then 79 sends the 79 record twice.
-            Case "127"
+            ' example, a reading of get_200, then get_ping, then get_200 sends the 2,00 record twice.
+            Case get_ping
             Case Else
                 If gett_stato <> RetInp Then
                 End If

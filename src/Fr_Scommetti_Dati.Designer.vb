@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Fr_Scommetti_Dati
     Inherits System.Windows.Forms.Form
 

@@ -75,6 +75,18 @@ Module Ui
             "serverip=127.0.0.1" & vbCrLf & "serverport=" & porta & vbCrLf & "[Fine]"
     End Function
 
+    ''' <summary>A file of the device folder that the native stand-in reads (Nothing deletes it).</summary>
+    Sub Dispositivo(ByVal nome As String, ByVal testo As String)
+        Dim cartella As String = Environment.GetEnvironmentVariable("INTERNAV_DEVICES")
+        Directory.CreateDirectory(cartella)
+        If testo Is Nothing Then File.Delete(Path.Combine(cartella, nome)) Else File.WriteAllText(Path.Combine(cartella, nome), testo)
+    End Sub
+
+    ''' <summary>Puts in a card whose memory holds text as funz_sc.Write leaves it (Nothing: takes it out).</summary>
+    Sub Carta(ByVal testo As String)
+        Dispositivo("card", If(testo Is Nothing, Nothing, funz_txt.EncryptString128Bit(testo, funz_txt.TipoCri.Sc).PadRight(224)))
+    End Sub
+
     ''' <summary>A port of this machine where nothing listens.</summary>
     Function PortaLibera() As Integer
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

@@ -713,7 +713,7 @@ exitsub:
                 var.Cliente_TipoLogin = Val(campi(1))
                 var.Cliente_Nome = campi(2)
                 var.Cliente_Cognome = campi(3)
-                var.Cliente_Saldo = Val(Replace(campi(4), ",", "."))
+                var.Cliente_Saldo = Val(campi(4))
                 var.Cliente_Residuo = campi(5)
                 var.Cliente_Sicurezza = campi(6)
                 var.Cliente_Software_Tipo = campi(7)

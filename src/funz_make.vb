@@ -81,7 +81,17 @@ Public Class funz_make
 
 #Region "controllo extra"
     Public Shared Sub controllo_extra(ByVal fr As Fr_Home, ByVal id_cliente As Single, ByVal tipo_login As Single)
-
+        ' The extras of the session (pag_print.txt, written by the print billing) are paid in
+        ' Fr_stampa; nothing to pay when the file is absent or 0.
+        Dim stmp As New funz_stampa
+        Dim debito As String = stmp.leggi(Application.StartupPath & "\pag_print.txt")
+        If debito = "" OrElse CDbl(debito) = 0 Then Exit Sub
+        Dim frm As New Fr_stampa
+        frm.FrHome = fr
+        frm.id_cliente = id_cliente
+        frm.tipo_login = tipo_login
+        frm.debito = debito
+        frm.Show()
     End Sub
 #End Region
 

@@ -31,7 +31,7 @@ Public Class DeviceTests
             home.FrPin.T_Pin.Text = "1234"
             home.FrPin.Btn_Ricarica.PerformClick()
             Assert.StartsWith(Testata & "1234", funz_txt.DecryptString128Bit(s.Ricevi(202), funz_txt.TipoCri.Sc))
-            s.Invia(200, String.Join(vbTab, "1", "1", "Mario", "Rossi", "12,50", "", "", "0", "", "", "N", "8"))
+            s.Invia(200, String.Join(vbTab, "1", "1", "Mario", "Rossi", "1250", "", "", "0", "", "", "N", "8"))
             Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
             home.Nav01.data_inizio = Now.AddSeconds(-11)
             Carta(Nothing)

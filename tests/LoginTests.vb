@@ -2,7 +2,7 @@ Imports System.Linq
 ''' <summary>Jobs 7, 8 and 9: user/password and prepaid PIN logins, new prepaid card.</summary>
 Public Class LoginTests
 
-    Friend Shared ReadOnly Mario As String = String.Join(vbTab, "1", "2", "Mario", "Rossi", "12,50", "", "", "0", "", "", "N", "7")
+    Friend Shared ReadOnly Mario As String = String.Join(vbTab, "1", "2", "Mario", "Rossi", "1250", "", "", "0", "", "", "N", "7")
 
     <Fact>
     Public Sub PasswordLogin_OpensSessionBar()

@@ -182,7 +182,7 @@ Module Server
         Else
             s.Cliente = c
             movimento += 1
-            Invia(s, codice, String.Join(vbTab, c.Id, c.TipoLogin, c.Nome, c.Cognome, Euro(c.Saldo), Residuo(c), "", "0", "", "", "N", movimento))
+            Invia(s, codice, String.Join(vbTab, c.Id, c.TipoLogin, c.Nome, c.Cognome, c.Saldo, Residuo(c), "", "0", "", "", "N", movimento))
         End If
     End Sub
 

@@ -96,12 +96,15 @@ Module Ui
         Return porta
     End Function
 
-    ''' <summary>Closes the station and the bars it left open, whose timers would go on.</summary>
+    ''' <summary>Closes the station and the forms it left open, whose timers would go on.</summary>
     Sub Chiudi(ByVal home As Fr_Home)
         Risponditore.Stop()
         If home.Nav01 IsNot Nothing Then home.Nav01.Dispose()
         If home.Man01 IsNot Nothing Then home.Man01.Dispose()
         home.Close()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
         Application.DoEvents()
     End Sub
 

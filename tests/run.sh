@@ -7,6 +7,7 @@ dotnet build "$root/tests/InterNavClient.Tests.vbproj" -nologo -v q -clp:ErrorsO
 gcc -shared -fPIC -o "$out/libinternavstub.so" "$root/stubs/native/internavstub.c"
 bash "$root/stubs/host.sh"
 bash "$root/stubs/printer.sh"
+bash "$root/stubs/radius/start.sh"
 packages="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"
 cp -n "$packages/xunit.runner.console/2.9.3/tools/net472/"* "$out/"
 touch "$out/testclient.7"

@@ -532,9 +532,15 @@ Partial Public Class Fr_Home
     Private Sub Btn_Web_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Web.Click
         Web()
     End Sub
+    ''' <summary>
+    ''' Opens the address box's text in the browser, with "http://" put in front where missing, as
+    ''' Link_LinkClicked does.
+    ''' </summary>
     Public Sub Web()
-
-
+        Dim home As String = T_Indirizzo.Text.Trim
+        If home = "" Then Exit Sub
+        If Mid(home, 1, 7) <> "http://" Then home = "http://" & home
+        webbrowser.Navigate2(home)
     End Sub
 
 

@@ -705,6 +705,7 @@ exitsub:
                 Pan_Sfondo.Visible = False
                 Pan_WalletGarden.Visible = True
                 Btn_Scommetti.Visible = True
+                Btn_Scommetti.Enabled = True
                 BrowseLink_Bet_Elraren()
             Case 151
                 Make_Logout()

@@ -66,6 +66,8 @@ Public Class Fr_Scommetti_Dati
         Dim ris As Integer = funz_sc.Write(d, "")
 
         If ris = 0 Then
+            ' Make_Login reads the user and password from the card text just written.
+            FrHome.SmartCard_tx = funz_sc.Read()
             FrHome.Make_Login()
             Me.Close() : Exit Sub
         Else

@@ -57,7 +57,7 @@ Public Class BrowserTests
             Assert.Equal("http://" & indirizzo & "/uno", home.webbrowser.LocationURL)
             Assert.Equal(home.webbrowser.LocationURL, home.T_Indirizzo.Text)
             home.T_Indirizzo.Text = indirizzo & "/due"
-            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(home.T_Indirizzo, {New KeyEventArgs(Keys.Enter)})
+            Solleva(home.T_Indirizzo, "OnKeyUp", New KeyEventArgs(Keys.Enter))
             Assert.Equal("http://" & indirizzo & "/due", home.T_Indirizzo.Text)
             Assert.Contains("pagina due", home.webbrowser.Document.Text)
             Chiudi(home)

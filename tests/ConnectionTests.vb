@@ -20,7 +20,7 @@ Public Class ConnectionTests
             Attendi(Function() home.L_Messaggio.Text = "Postazione non Collegata al Server")
             Assert.False(home.Pan_Menu.Visible)
             home.timer_conn = 20
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(home.L_Messaggio, {EventArgs.Empty})
+            Solleva(home.L_Messaggio, "OnDoubleClick", EventArgs.Empty)
             s.Accetta()
             Attendi(Function() home.L_Messaggio.Text.StartsWith("Connessione al Server..."))
             Chiudi(home)

@@ -116,11 +116,7 @@ Public Class PrintTests
     Public Sub HourlyLogOut_SendsPrintTotal503WithoutPaymentForm()
         Using s As New Server
             Dim home As Fr_Home = s.Avvia()
-            home.T_Uid.Text = "ora" : home.T_Pwd.Text = "ora"
-            home.Btn_Password.PerformClick()
-            s.Ricevi(201)
-            s.Invia(200, String.Join(vbTab, "5", "9", "Ospite", "Orario", "1000", "", "", "0", "", "", "N", "9"))
-            Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
+            s.Entra(home, "ospite", String.Join(vbTab, "5", "9", "Ospite", "Orario", "1000", "", "", "0", "", "", "N", "9"))
             File.WriteAllText(Path.Combine(Application.StartupPath, "pag_print.txt"), "1,25")
             home.Nav01.data_inizio = Now.AddSeconds(-11)
             s.Invia(130, "")

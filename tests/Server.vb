@@ -30,12 +30,12 @@ Public Class Server
         Return home
     End Function
 
-    ''' <summary>Logs Mario in by user and password; the server accepts with 200.</summary>
-    Public Sub Entra(ByVal home As Fr_Home)
-        home.T_Uid.Text = "mario" : home.T_Pwd.Text = "mario1"
+    ''' <summary>Logs a customer in by user and password (Mario unless told); the server accepts with 200.</summary>
+    Public Sub Entra(ByVal home As Fr_Home, Optional ByVal uid As String = "mario", Optional ByVal accettato As String = Nothing)
+        home.T_Uid.Text = uid : home.T_Pwd.Text = uid & "1"
         home.Btn_Password.PerformClick()
         Ricevi(201)
-        Invia(200, LoginTests.Mario)
+        Invia(200, If(accettato, LoginTests.Mario))
         Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
     End Sub
 

@@ -35,7 +35,7 @@ Public Class StationTests
                                       f.Btn_Chiudi.PerformClick()
                                       f.Close()
                                   End Sub)
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(home.L_Admin, {EventArgs.Empty})
+            Solleva(home.L_Admin, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal("ok", s.Ricevi(301))
             Attendi(Function() home.IsDisposed OrElse Not home.Visible)
             Chiudi(home)

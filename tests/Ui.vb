@@ -49,6 +49,11 @@ Module Ui
         Loop
     End Sub
 
+    ''' <summary>Raises a control's event as the user's action does (OnKeyUp, OnDoubleClick, ...).</summary>
+    Sub Solleva(ByVal controllo As Control, ByVal evento As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(controllo, {e})
+    End Sub
+
     ''' <summary>The station as Main starts it, with ini (Nothing: no ini file) beside the exe.</summary>
     Function Avvia(ByVal ini As String) As Fr_Home
         Dim percorso As String = Path.Combine(Application.StartupPath, "internavclient.ini")

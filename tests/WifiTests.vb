@@ -10,7 +10,7 @@ Public Class WifiTests
 
     Private Shared Sub Tessera(ByVal home As Fr_Home, ByVal codice As String)
         home.T_Pin.Text = codice
-        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(home.T_Pin, {New KeyEventArgs(Keys.Return)})
+        Solleva(home.T_Pin, "OnKeyUp", New KeyEventArgs(Keys.Return))
     End Sub
 
     <Fact>

@@ -171,8 +171,8 @@ Module Server
         Return clienti.FirstOrDefault(Function(c) c.Id = id.Trim())
     End Function
 
-    ''' <summary>Logs customer c in (200, or 240 for wifi) or says why not (201).</summary>
-    Private Sub Accesso(ByVal s As Stazione, ByVal c As Cliente, ByVal pwd As String, Optional ByVal codice As Integer = 200)
+    ''' <summary>Logs customer c in (200; a card login is login type 1) or says why not (201).</summary>
+    Private Sub Accesso(ByVal s As Stazione, ByVal c As Cliente, ByVal pwd As String, Optional ByVal tipoLogin As Integer = 0)
         If c Is Nothing Then
             Invia(s, 201, "24")
         ElseIf pwd IsNot Nothing AndAlso c.Pwd <> pwd Then
@@ -182,7 +182,7 @@ Module Server
         Else
             s.Cliente = c
             movimento += 1
-            Invia(s, codice, String.Join(vbTab, c.Id, c.TipoLogin, c.Nome, c.Cognome, c.Saldo, Residuo(c), "", "0", "", "", "N", movimento))
+            Invia(s, 200, String.Join(vbTab, c.Id, If(tipoLogin > 0, tipoLogin, c.TipoLogin), c.Nome, c.Cognome, c.Saldo, Residuo(c), "", "0", "", "", "N", movimento))
         End If
     End Sub
 
@@ -211,7 +211,7 @@ Module Server
                     Dim parti As String() = Split(Mid(dato, 4), "__")
                     Accesso(s, clienti.FirstOrDefault(Function(c) c.Carta <> "" AndAlso c.Carta = parti(0)), If(parti.Length > 1, parti(1), ""))
                 Else
-                    Accesso(s, DaCarta(chiaro), Nothing)
+                    Accesso(s, DaCarta(chiaro), Nothing, 1)
                 End If
             Case 203
                 Dim p As Prepagata = prepagate.FirstOrDefault(Function(x) x.Pin = chiaro)

@@ -84,4 +84,37 @@ Public Class LoginTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub NewCustomerForm_ChecksAdminPasswordAndMandatoryFields_Sends204()
+        Using s As New Server
+            Dim home As Fr_Home = s.Avvia()
+            home.var.pwd_dati = "S" & funz_txt.EncryptString128Bit("dati", funz_txt.TipoCri.Pwd)
+            home.prep = "777788889999"
+            s.Invia(201, "23")
+            Attendi(Function() Application.OpenForms.OfType(Of Fr_Cliente_Tipo).Any())
+            Application.OpenForms.OfType(Of Fr_Cliente_Tipo).First().Btn_Nuovo.PerformClick()
+            Dim f As Fr_Cliente_New = home.FrNew
+            Rispondi(DialogResult.OK)
+            f.T_Pwd_Admin.Text = "sbagliata"
+            f.Btn_Ok.PerformClick()
+            f.T_Pwd_Admin.Text = "dati"
+            f.Btn_Ok.PerformClick()
+            f.T_Nome.Text = "Anna" : f.T_Cognome.Text = "Bianchi" : f.T_DataNascita.Checked = True
+            For Each campo As TextBox In {f.T_LuogoNascita, f.T_Nazionalita, f.T_Doc_Tipo, f.T_Doc_Numero, f.T_Doc_Rilasc_da, f.T_Indirizzo, f.T_Cap, f.T_Citta, f.T_Prov, f.T_Nazione}
+                campo.Text = "x"
+            Next
+            f.T_Doc_Rilasc_il.Checked = True : f.T_Doc_Scadenza.Checked = True
+            f.T_UserId.Text = "annab" : f.T_Password.Text = "pw"
+            f.Btn_Ok.PerformClick()
+            f.Check_Privacy.Checked = True
+            f.Btn_Ok.PerformClick()
+            Assert.Equal({"La password Amministratore non è corretta", "il campo NOME è obbligatorio", "il campo AUTORIZZAZIONE TRATTAMENTO DATI è obbligatorio"}, Messaggi.ToArray())
+            Dim record As String() = s.Ricevi(204).Split(CChar(vbTab))
+            Assert.Equal({"777788889999", "Anna", "Bianchi"}, record.Take(3).ToArray())
+            Assert.Equal({"annab", "pw", ""}, record.Skip(record.Length - 3).ToArray())
+            Chiudi(home)
+        End Using
+    End Sub
+
 End Class

@@ -84,7 +84,6 @@ Public Class LoginTests
         End Using
     End Sub
 
-
     <Fact>
     Public Sub NewCustomerForm_ChecksAdminPasswordAndMandatoryFields_Sends204()
         Using s As New Server

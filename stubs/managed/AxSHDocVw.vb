@@ -11,7 +11,6 @@ Imports System.Text.RegularExpressions
 Namespace AxSHDocVw
 
     Public Class DWebBrowserEvents2_DocumentCompleteEvent
-        Public pDisp As Object
         Public uRL As Object
         Public Sub New(ByVal url As String)
             Me.uRL = url
@@ -19,9 +18,7 @@ Namespace AxSHDocVw
     End Class
 
     Public Class DWebBrowserEvents2_BeforeNavigate2Event
-        Public pDisp As Object
         Public uRL As Object
-        Public cancel As Boolean
         Public Sub New(ByVal url As String)
             Me.uRL = url
         End Sub
@@ -56,9 +53,7 @@ Namespace AxSHDocVw
         End Sub
 
         Public Sub Navigate(ByVal url As String, Optional ByVal flags As Object = Nothing, Optional ByVal targetFrameName As Object = Nothing, Optional ByVal postData As Object = Nothing, Optional ByVal headers As Object = Nothing)
-            Dim before As New DWebBrowserEvents2_BeforeNavigate2Event(url)
-            RaiseEvent BeforeNavigate2(Me, before)
-            If before.cancel Then Return
+            RaiseEvent BeforeNavigate2(Me, New DWebBrowserEvents2_BeforeNavigate2Event(url))
             Console.WriteLine("navigate " & url)
             _LocationURL = url
             _Document = mshtml.HTMLDocument.Load(url)

@@ -27,8 +27,6 @@ Namespace PrinterQueueWatch
 
         Public Enum MonitorJobEventInformationLevels
             MaximumJobInformation = 1
-            MinimumJobInformation = 2
-            NoJobInformation = 3
         End Enum
 
         Public Event JobAdded(ByVal sender As Object, ByVal e As PrintJobEventArgs)

@@ -533,13 +533,13 @@ Partial Public Class Fr_Home
         Web()
     End Sub
     ''' <summary>
-    ''' Opens the address box's text in the browser, with "http://" put in front where missing, as
-    ''' Link_LinkClicked does.
+    ''' Opens the address box's text in the browser, with "http://" put in front of an address that
+    ''' names no scheme.
     ''' </summary>
     Public Sub Web()
         Dim home As String = T_Indirizzo.Text.Trim
         If home = "" Then Exit Sub
-        If Mid(home, 1, 7) <> "http://" Then home = "http://" & home
+        If InStr(home, "://") = 0 Then home = "http://" & home
         webbrowser.Navigate2(home)
     End Sub
 

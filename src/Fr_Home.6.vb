@@ -107,6 +107,7 @@ Partial Public Class Fr_Home
                         ' SmartCard_Changed is set, so one inserted card is handled once.
                         If funz_sc.Stato() = funz_sc.ScStatoEnum.SmartCardOk Then
                             If SmartCard_Changed Then
+                                cod_prepagata = ""
                                 ' Null characters are stripped, then the text is cut at the first
                                 ' space, keeping the space: "AB12 XY" has its space at position 5,
                                 ' so Mid returns "AB12 ".
@@ -416,6 +417,8 @@ Partial Public Class Fr_Home
         sl01.ShowDialog()
         Me.TopMost = True
         sblocca = 1
+        ' A close asked while the dialog was open (server 140) was ignored by the disabled form.
+        If fai_close = 2 Then Me.Close()
 
 
     End Sub

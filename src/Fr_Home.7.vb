@@ -302,6 +302,7 @@ Partial Public Class Fr_Home
 
         wifi_dati = user & ";" & tempo_gia_utilizzato
         var.wifi = True
+        cod_prepagata = ""
         Call Invia_Dati(240, user)
 
     End Sub
@@ -358,6 +359,7 @@ Partial Public Class Fr_Home
 
             Messaggio = Messaggi_Enum.Cliente_InConnessione
             UidPwd_tx = T_Uid.Text.Trim & vbTab & T_Pwd.Text.Trim
+            cod_prepagata = ""
 
             Call Invia_Dati(201, funz_txt.EncryptString128Bit(T_Uid.Text.Trim & vbTab & T_Pwd.Text.Trim, funz_txt.TipoCri.Reg_File))
 
@@ -473,6 +475,7 @@ Partial Public Class Fr_Home
             End If
 
             Messaggio = Messaggi_Enum.Cliente_InConnessione
+            cod_prepagata = ""
 
             Call Invia_Dati(215, funz_txt.EncryptString128Bit(T_Gettoniera_Uid.Text.Trim & vbTab & T_Gettoniera_Pwd.Text.Trim, funz_txt.TipoCri.Reg_File))
         End If

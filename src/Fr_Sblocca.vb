@@ -138,6 +138,7 @@ Public Class Fr_Sblocca
         FrHome.Invia_Dati(301, "ok")
         FrHome.Close_SbloccaOs()
         FrHome.fai_close = 1
+        Me.Close()
 
     End Sub
 

@@ -414,9 +414,9 @@ Public Class funz_make
             Dim data_ini As DateTime = CDate(Mid(Fr.var.Cliente_Residuo, 7, 2) & "/" & Mid(Fr.var.Cliente_Residuo, 5, 2) & "/" & Mid(Fr.var.Cliente_Residuo, 1, 4) & " " & Mid(Fr.var.Cliente_Residuo, 9, 2) & ":" & Mid(Fr.var.Cliente_Residuo, 11, 2) & ":" & Mid(Fr.var.Cliente_Residuo, 13, 2))
             Dim data_fin As DateTime = CDate(Mid(Fr.var.Cliente_Residuo, 21, 2) & "/" & Mid(Fr.var.Cliente_Residuo, 19, 2) & "/" & Mid(Fr.var.Cliente_Residuo, 15, 4) & " " & Mid(Fr.var.Cliente_Residuo, 23, 2) & ":" & Mid(Fr.var.Cliente_Residuo, 25, 2) & ":" & Mid(Fr.var.Cliente_Residuo, 27, 2))
 
-            ' The value is in seconds despite its name: the first stamp minus the second, plus 1,
-            ' e.g. first 90 s after second gives 91.
-            durata_giorni = CInt(DateDiff(DateInterval.Second, data_fin, data_ini) + 1)
+            ' The value is in minutes despite its name: the first stamp minus the second, e.g.
+            ' first 90 minutes after second gives 90.
+            durata_giorni = CInt(DateDiff(DateInterval.Minute, data_fin, data_ini))
             Select Case durata_giorni
                 ' Elapsed time since data_inizio is added to a midnight base date to split it into
                 ' hours and minutes, so hours wrap after 24.
@@ -430,15 +430,15 @@ Public Class funz_make
                 ' The second 1440 bound keeps the exact countdown for short values; anything at or
                 ' above it shows "+ 24h".
                 Case Is < 1440
-                    ' E.g. 125 seconds added to the midnight base reads 0 hours and 02 minutes, so
-                    ' the label shows "0h 02'" and the end is now plus 125 s.
+                    ' E.g. 125 minutes added to the midnight base read 2 hours and 05 minutes, so
+                    ' the label shows "2h 05'" and the end is now plus 125 minutes.
                     If agg = 1 Then
                         Dim data_inizio As DateTime = CDate("1/1/2000")
-                        data_inizio = DateAdd(DateInterval.Second, durata_giorni, data_inizio)
+                        data_inizio = DateAdd(DateInterval.Minute, durata_giorni, data_inizio)
 
                         Fr.Nav01.L_timeFine.Text = data_inizio.Hour.ToString & "h " & Format(data_inizio, "mm") & "'"
 
-                        Fr.Nav01.L_Fine.Text = Format(DateAdd(DateInterval.Second, durata_giorni, Now), "dd/MM/yy HH:mm:ss")
+                        Fr.Nav01.L_Fine.Text = Format(DateAdd(DateInterval.Minute, durata_giorni, Now), "dd/MM/yy HH:mm:ss")
                     End If
                     ' Warnings fire only when the value is exactly 1, 3 or 5. Only "ita" and "eng"
                     ' get a message, and any other lingua shows none.
@@ -468,7 +468,7 @@ Public Class funz_make
                     End Select
                 Case Else
                     Fr.Nav01.L_timeFine.Text = "+ 24h"
-                    Fr.Nav01.L_Fine.Text = Format(DateAdd(DateInterval.Second, durata_giorni, Now), "dd/MM/yy HH:mm:ss")
+                    Fr.Nav01.L_Fine.Text = Format(DateAdd(DateInterval.Minute, durata_giorni, Now), "dd/MM/yy HH:mm:ss")
             End Select
 
 

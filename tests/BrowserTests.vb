@@ -60,6 +60,10 @@ Public Class BrowserTests
             Solleva(home.T_Indirizzo, "OnKeyUp", New KeyEventArgs(Keys.Enter))
             Assert.Equal("http://" & indirizzo & "/due", home.T_Indirizzo.Text)
             Assert.Contains("pagina due", home.webbrowser.Document.Text)
+            Dim sicuro As String = "https://127.0.0.1:" & PortaLibera() & "/uno"
+            home.T_Indirizzo.Text = sicuro
+            Solleva(home.T_Indirizzo, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(sicuro, home.webbrowser.LocationURL)
             Chiudi(home)
         End Using
     End Sub

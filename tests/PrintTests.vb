@@ -88,6 +88,17 @@ Public Class PrintTests
             Assert.Equal("0,60", home.Nav01.L_extra.Text)
             Assert.Equal("0,6", File.ReadAllText(Path.Combine(Application.StartupPath, "pag_print.txt")))
             Assert.False(s.HaRicevuto(509))
+            ' A second session: the first bar's printer, dropped at log-out, still watches the queue.
+            home.Nav01.data_inizio = Now.AddSeconds(-11)
+            s.Invia(130, "")
+            s.Ricevi(251)
+            s.Entra(home)
+            s.Invia(161, "Ufficio" & vbCrLf)
+            Attendi(Function() home.Nav01.timer_extra.Enabled)
+            File.WriteAllText(Path.Combine(coda, "seconda"), "machine=POS-01" & vbLf & "pages=1" & vbLf)
+            Assert.Equal("0_Ufficio_POS-01_Mario Rossi_1_0,1", s.Ricevi(509))
+            Assert.Equal("0,10", home.Nav01.L_extra.Text)
+            Assert.Equal("0,1", File.ReadAllText(Path.Combine(Application.StartupPath, "pag_print.txt")))
             Chiudi(home)
         End Using
     End Sub

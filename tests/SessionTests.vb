@@ -10,9 +10,13 @@ Public Class SessionTests
             s.Entra(home)
             Assert.Equal(Format(Now, "dd/MM/yy"), Strings.Left(home.Nav01.L_Inizio.Text, 8))
             s.Ricevi(209)
-            s.Invia(209, "12,50" & vbTab & Now.AddSeconds(20 * 60).ToString("yyyyMMddHHmmss") & Now.ToString("yyyyMMddHHmmss"))
+            home.var.messaggio_tempo_rim = True
+            s.Invia(209, "12,50" & vbTab & Now.AddMinutes(5).ToString("yyyyMMddHHmmss") & Now.ToString("yyyyMMddHHmmss"))
             Attendi(Function() home.Nav01.L_Saldo.Text = "12,50")
-            Assert.Matches("^0h 20'$", home.Nav01.L_timeFine.Text)
+            Assert.Equal("0h 05'", home.Nav01.L_timeFine.Text)
+            Attendi(Function() Application.OpenForms.OfType(Of Fr_Messaggio_auto).Any(Function(f) f.lblTesto.Text = "ATTENZIONE, Tra 5 minuti la vostra sessione terminerà"))
+            s.Invia(209, "30,00" & vbTab & Now.AddHours(25).ToString("yyyyMMddHHmmss") & Now.ToString("yyyyMMddHHmmss"))
+            Attendi(Function() home.Nav01.L_timeFine.Text = "+ 24h")
             File.WriteAllText(Path.Combine(Application.StartupPath, "invia.inav"), "sito visitato")
             Assert.Equal("sito visitato", s.Ricevi(262))
             Chiudi(home)
@@ -35,9 +39,17 @@ Public Class SessionTests
     End Sub
 
     <Fact>
-    Public Sub NoCredit_OpensTopUp_CodeSentThenLoginAgain()
+    Public Sub NoCredit_AfterAPrepaidSession_OpensTopUp_CodeSentForThisCustomerThenLoginAgain()
         Using s As New Server
             Dim home As Fr_Home = s.Avvia()
+            home.T_Pin.Text = "111122223333"
+            home.Btn_Prepagate.PerformClick()
+            s.Ricevi(203)
+            s.Invia(200, LoginTests.Mario)
+            Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
+            home.Nav01.data_inizio = Now.AddSeconds(-11)
+            s.Invia(130, "")
+            s.Ricevi(251)
             home.T_Uid.Text = "anna" : home.T_Pwd.Text = "anna1"
             home.Btn_Password.PerformClick()
             s.Ricevi(201)

@@ -13,12 +13,13 @@ Public Class StartTests
 
     <Fact>
     Public Sub SecondInstance_AsksToStopTheFirst()
-        ' A process that bears this program's process name stands for the first instance.
+        ' A station run, as start.sh runs it, by a copy of the Mono runtime that bears this
+        ' program's process name stands for the first instance.
         Dim cartella As String = Path.Combine(Path.GetTempPath(), "secondinstance")
         Directory.CreateDirectory(cartella)
         Dim nome As String = Path.Combine(cartella, Process.GetCurrentProcess().ProcessName)
-        File.Copy("/bin/sleep", nome, True)
-        Dim primo As Process = Process.Start(nome, "60")
+        File.Copy("/usr/bin/mono", nome, True)
+        Dim primo As Process = Process.Start(nome, Path.Combine(Application.StartupPath, "InterNavClient.exe"))
         Dim home As Fr_Home = Ferma()
         Try
             Rispondi(DialogResult.No)

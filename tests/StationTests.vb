@@ -33,11 +33,10 @@ Public Class StationTests
                                       f.Btn_Ok.PerformClick()
                                       Assert.True(f.Btn_Chiudi.Visible)
                                       f.Btn_Chiudi.PerformClick()
-                                      f.Close()
                                   End Sub)
             Solleva(home.L_Admin, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal("ok", s.Ricevi(301))
-            Attendi(Function() home.IsDisposed OrElse Not home.Visible)
+            Attendi(Function() home.IsDisposed)
             Chiudi(home)
         End Using
     End Sub

@@ -1,6 +1,7 @@
 ' Stand-in for InterNavClientAgg, the updater that the client starts when the server sends an
 ' update (302): it waits for the client that started it to end, puts client.agg in place of
-' InterNavClient.exe beside it, and starts the client again.
+' InterNavClient.exe beside it, and starts the client again (by the copy of the Mono runtime named
+' InterNavClient beside it when there is one, as start.sh does).
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Threading
@@ -22,7 +23,8 @@ Module Aggiorna
         File.Copy(nuovo, Path.Combine(cartella, "InterNavClient.exe"), True)
         File.Delete(nuovo)
         Console.WriteLine("InterNavClientAgg: client updated, starting it again")
-        Process.Start(New ProcessStartInfo("mono", "InterNavClient.exe") With {.WorkingDirectory = cartella, .UseShellExecute = False})
+        Dim runtime As String = Path.Combine(cartella, "InterNavClient")
+        Process.Start(New ProcessStartInfo(If(File.Exists(runtime), runtime, "mono"), "InterNavClient.exe") With {.WorkingDirectory = cartella, .UseShellExecute = False})
     End Sub
 
     ''' <summary>State and parent of a process (fields 3 and 4 of /proc/PID/stat).</summary>

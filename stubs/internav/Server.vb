@@ -1,8 +1,9 @@
 ' Stand-in for the InterNav server, which commands the stations (see README). It accepts stations
-' on 127.0.0.1 with the framing of the socket stand-in, pings them, answers logins, top-ups and
-' balances from the plain files of its data folder (kept in memory: changes last until it stops),
-' logs every packet it gets (enc() payloads decrypted with funz_txt), sends whatever its operator
-' types, and serves the two pages of the web service over HTTP.
+' on every address of this machine with the framing of the socket stand-in, pings them, answers
+' logins, top-ups and balances from the plain files of its data folder (kept in memory: changes
+' last until it stops), logs every packet it gets (enc() payloads decrypted with funz_txt), sends
+' whatever its operator types, and serves the two pages of the web service over HTTP on 127.0.0.1.
+' Without operator input (started by a station in kiosk mode) it serves until it is stopped.
 ' Usage: mono internav.exe [port 9074] [web port 8074] [data folder]
 Imports System.Collections.Generic
 Imports System.IO
@@ -50,16 +51,22 @@ Module Server
         For Each r As String() In Righe("prepagate.txt")
             prepagate.Add(New Prepagata With {.Pin = r(0), .Attiva = r(1) = "S", .ClienteId = r(2), .Valore = CInt(r(3))})
         Next
-        Dim ascolto As New TcpListener(IPAddress.Loopback, porta)
-        ascolto.Start()
+        Dim ascolto As New TcpListener(IPAddress.Any, porta)
+        Try
+            ascolto.Start()
+        Catch ex As SocketException
+            Console.WriteLine("internav: port " & porta & " taken, " & ex.Message)
+            Return
+        End Try
         Avvia(Sub() Accetta(ascolto))
         Avvia(Sub() Web(portaWeb))
         Avvia(AddressOf Ping)
-        Console.WriteLine("internav: stations on 127.0.0.1:" & porta & ", web service on http://127.0.0.1:" & portaWeb & "/")
+        Console.WriteLine("internav: stations on port " & porta & " of every address, web service on http://127.0.0.1:" & portaWeb & "/")
         Console.WriteLine("commands: list | send CODE TEXT (\t \n, @file; 302: a file's bytes) | quit")
         Do
             Dim riga As String = Console.ReadLine()
-            If riga Is Nothing OrElse riga = "quit" Then Exit Do
+            If riga Is Nothing Then Thread.Sleep(Timeout.Infinite)
+            If riga = "quit" Then Exit Do
             Comando(riga)
         Loop
         ascolto.Stop()
@@ -85,7 +92,12 @@ Module Server
 
     Private Sub Accetta(ByVal ascolto As TcpListener)
         Do
-            Dim s As New Stazione With {.Client = ascolto.AcceptTcpClient()}
+            Dim s As New Stazione
+            Try
+                s.Client = ascolto.AcceptTcpClient()
+            Catch ex As SocketException
+                Return
+            End Try
             SyncLock stazioni
                 s.Id = If(stazioni.Count = 0, 1, stazioni.Max(Function(x) x.Id) + 1)
                 stazioni.Add(s)

@@ -1,7 +1,9 @@
 ' Stand-in for the PrinterQueueWatch component: one spool folder per printer, named after the
 ' printer under the folder that INTERNAV_SPOOL names (default: "spool" beside the program). A job
-' file dropped there ("machine=", "printer=", "pages=", "copies=" lines) raises JobAdded, then
-' JobDeleted with its PrintJob, on the thread that set DeviceName.
+' file dropped there ("machine=", "printer=", "pages=", "copies=" lines) is read once and removed;
+' as a print queue does, every monitor of that printer then raises JobAdded, then JobDeleted with
+' its PrintJob, on the thread that set its DeviceName.
+Imports System.Collections.Generic
 Imports System.IO
 Imports System.Threading
 
@@ -37,7 +39,9 @@ Namespace PrinterQueueWatch
 
         Public Property MonitorJobEventInformationLevel As MonitorJobEventInformationLevels
 
-        Private watcher As FileSystemWatcher
+        Private Shared ReadOnly monitors As New List(Of PrinterMonitorComponent)
+        Private Shared ReadOnly watchers As New Dictionary(Of String, FileSystemWatcher)
+        Private context As SynchronizationContext
         Private _DeviceName As String = ""
 
         Public Sub New(ByVal container As System.ComponentModel.IContainer)
@@ -56,18 +60,23 @@ Namespace PrinterQueueWatch
             End Get
             Set(ByVal value As String)
                 _DeviceName = value
-                If watcher IsNot Nothing Then watcher.Dispose()
+                context = If(SynchronizationContext.Current, New SynchronizationContext())
                 Dim folder As String = SpoolFolder(value)
                 Directory.CreateDirectory(folder)
-                Dim context As SynchronizationContext = If(SynchronizationContext.Current, New SynchronizationContext())
-                watcher = New FileSystemWatcher(folder)
-                AddHandler watcher.Created, Sub(s, e) context.Post(Sub(state) Spooled(e.FullPath), Nothing)
-                watcher.EnableRaisingEvents = True
+                SyncLock monitors
+                    If Not monitors.Contains(Me) Then monitors.Add(Me)
+                    If watchers.ContainsKey(folder) Then Return
+                    Dim watcher As New FileSystemWatcher(folder)
+                    AddHandler watcher.Created, Sub(s, e) Spooled(value, e.FullPath)
+                    watcher.EnableRaisingEvents = True
+                    watchers(folder) = watcher
+                End SyncLock
             End Set
         End Property
 
-        Private Sub Spooled(ByVal file As String)
-            Dim job As New PrintJob With {.PrinterName = _DeviceName}
+        ''' <summary>Reads the job file, removes it and tells every monitor of the printer.</summary>
+        Private Shared Sub Spooled(ByVal printer As String, ByVal file As String)
+            Dim job As New PrintJob With {.PrinterName = printer}
             Thread.Sleep(100)
             Try
                 For Each line As String In System.IO.File.ReadAllLines(file)
@@ -84,6 +93,21 @@ Namespace PrinterQueueWatch
             Catch ex As IOException
                 Return
             End Try
+            SyncLock monitors
+                For Each m As PrinterMonitorComponent In monitors.FindAll(Function(x) x._DeviceName = printer)
+                    m.context.Post(Sub(state) m.Raise(job), Nothing)
+                Next
+            End SyncLock
+        End Sub
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            SyncLock monitors
+                monitors.Remove(Me)
+            End SyncLock
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Private Sub Raise(ByVal job As PrintJob)
             RaiseEvent JobAdded(Me, New PrintJobEventArgs(job))
             RaiseEvent JobDeleted(Me, New PrintJobEventArgs(job))
         End Sub

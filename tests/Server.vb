@@ -39,6 +39,13 @@ Public Class Server
         Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
     End Sub
 
+    ''' <summary>Ends the session by the server's 130, past the bar's first 10 seconds; the station sends 251.</summary>
+    Public Sub Esci(ByVal home As Fr_Home)
+        home.Nav01.data_inizio = Now.AddSeconds(-11)
+        Invia(130, "")
+        Ricevi(251)
+    End Sub
+
     ''' <summary>Waits for the station to connect.</summary>
     Public Sub Accetta()
         Attendi(Function() ascolto.Pending())

@@ -28,9 +28,7 @@ Public Class SessionTests
         Using s As New Server
             Dim home As Fr_Home = s.Avvia()
             s.Entra(home)
-            home.Nav01.data_inizio = Now.AddSeconds(-11)
-            s.Invia(130, "")
-            s.Ricevi(251)
+            s.Esci(home)
             Attendi(Function() home.Visible)
             Assert.Equal(Fr_Home.StatoConn_Enum.Connesso, home.Stato_Connessione)
             Assert.Equal("", home.var.Cliente_Nome)
@@ -47,9 +45,7 @@ Public Class SessionTests
             s.Ricevi(203)
             s.Invia(200, LoginTests.Mario)
             Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.Visible)
-            home.Nav01.data_inizio = Now.AddSeconds(-11)
-            s.Invia(130, "")
-            s.Ricevi(251)
+            s.Esci(home)
             home.T_Uid.Text = "anna" : home.T_Pwd.Text = "anna1"
             home.Btn_Password.PerformClick()
             s.Ricevi(201)

@@ -77,6 +77,7 @@ Public Class Fr_Admin
             Case Chr(8), Chr(9)
             Case "."c
                 Me.T_Srv_Ip2.Focus()
+                e.Handled = True
             Case Else
                 Beep()
                 e.Handled = True
@@ -89,6 +90,7 @@ Public Class Fr_Admin
             Case Chr(8), Chr(9)
             Case "."c
                 Me.T_Srv_Ip3.Focus()
+                e.Handled = True
             Case Else
                 Beep()
                 e.Handled = True
@@ -101,6 +103,7 @@ Public Class Fr_Admin
             Case Chr(8), Chr(9)
             Case "."c
                 Me.T_Srv_Ip4.Focus()
+                e.Handled = True
             Case Else
                 Beep()
                 e.Handled = True
@@ -116,6 +119,7 @@ Public Class Fr_Admin
             Case Chr(8), Chr(9)
             Case "."c
                 Me.T_Srv_Porta.Focus()
+                e.Handled = True
             Case Else
                 Beep()
                 e.Handled = True
@@ -236,6 +240,12 @@ Public Class Fr_Admin
             Exit Sub
         End If
 
+        If Val(Me.T_Srv_Porta.Text.Trim) > 65535 Then
+            MessageBox.Show("Il valore deve essere compreso da 0 a 65535", "errore porta server", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.T_Srv_Porta.Focus()
+            Exit Sub
+        End If
+
         FrHome.var.pos_nome = Me.T_Pos_Nome.Text.Trim
         ' The octets are joined exactly as typed after trimming, so "010" stays "010" in the
         ' stored address.
@@ -249,11 +259,10 @@ Public Class Fr_Admin
         End If
         ' Unlike the other fields, the key is stored without trimming.
         FrHome.var.tcp_srv_key = Me.T_Srv_Chiave.Text
-        ' Persists through funz_client_ini.SalvaIni, passing FrHome with the name, address, port
-        ' and key set above.
-        funz_client_ini.SalvaIni(FrHome)
 
         '--- Permesso di esecuzione iniziale
+        ' Without the rights to write the machine's Run key the autostart is left as it is.
+        Try
         If Me.Check_RegEdit.Checked = True Then
             Dim key As RegistryKey
             ' The HKLM Run key starts the listed program at Windows logon. The value named
@@ -271,6 +280,8 @@ Public Class Fr_Admin
             Try : key.DeleteValue("Internavclient") : Catch ex As Exception : End Try
             key.Close()
         End If
+        Catch ex As Exception
+        End Try
 
         '--- gettoniera
         If Me.Check_Gettoniera.Checked = True Then
@@ -286,6 +297,9 @@ Public Class Fr_Admin
             FrHome.var.gettoniera = ""
             FrHome.var.gettoniera_tipo = ""
         End If
+        ' Persists through funz_client_ini.SalvaIni, passing FrHome with the name, address, port,
+        ' key and coin box set above.
+        funz_client_ini.SalvaIni(FrHome)
 
         ' The form closes only after every check passed and every value was applied.
         Me.Close()

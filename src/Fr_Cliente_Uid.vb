@@ -51,7 +51,7 @@ Public Class Fr_Cliente_Uid
         If t >= 10 Then Me.Close()
     End Sub
 
-    Private Sub T_xxx_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyUp, T_Uid.KeyUp
+    Private Sub T_xxx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyDown, T_Uid.KeyDown
         ' KeyData matches Keys.Enter only when no modifier key is held, so Shift+Enter does
         ' nothing.
         Select Case e.KeyData

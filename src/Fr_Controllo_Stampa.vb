@@ -150,12 +150,14 @@ Public Class Fr_Controllo_Stampa
 
         ' The heading is centred in a 180 mm band that starts 15 mm from the left. For example, a
         ' width of 120 gives x = 15 + 30 = 45.
-        e.Graphics.DrawString("REPORT PAGINE STAMPATE", Fnt_Field, Brushes.Black, 15 + ((180 - e.Graphics.MeasureString("REPORT PAGINE STAMPATE", Fnt_Titolo).Width) / 2), 40)
+        e.Graphics.DrawString("REPORT PAGINE STAMPATE", Fnt_Titolo, Brushes.Black, 15 + ((180 - e.Graphics.MeasureString("REPORT PAGINE STAMPATE", Fnt_Titolo).Width) / 2), 40)
         e.Graphics.DrawString("Cliente: " & Fr_Home.Var.Cliente_Nome & " " & Fr_Home.Var.Cliente_Cognome, Fnt_Field, Brushes.Black, 10, 55)
         e.Graphics.DrawString("Pagine stampate: " & copie * pagine, Fnt_Field, Brushes.Black, 10, 70)
         e.Graphics.DrawString("Ora: " & Date.Now, Fnt_Field, Brushes.Black, 10, 85)
 
         ' The report is always a single page.
         e.HasMorePages = False
+        myPen.Dispose() : myPenS.Dispose() : myBrushGray.Dispose()
+        Fnt_Titolo.Dispose() : Fnt_Field.Dispose() : Fnt_Titolo_B.Dispose() : Fnt_Field_B.Dispose()
     End Sub
 End Class

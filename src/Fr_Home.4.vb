@@ -424,7 +424,7 @@ Partial Public Class Fr_Home
             End If
             ' The address box is enabled whenever a link is followed through this handler.
             T_Indirizzo.Enabled = True
-            If Mid(home, 1, 7) <> "http://" Then
+            If InStr(home, "://") = 0 Then
                 home = "http://" & home
             End If
 
@@ -472,9 +472,9 @@ Partial Public Class Fr_Home
             Smit_Label.TabIndex = 6 + i
             Smit_Label.TabStop = True
             Smit_Label.Text = testo(1)
-            ' The Tag stores the label text and the URL so the click handler can navigate without
+            ' The Tag stores the row's id and the URL so the click handler can navigate without
             ' scanning Scommesse_txt again.
-            Smit_Label.Tag = testo(1) & vbTab & testo(2)
+            Smit_Label.Tag = testo(0) & vbTab & testo(2)
             AddHandler Smit_Label.LinkClicked, AddressOf Link_Bet_LinkClicked
             Pan_Right_Link.Controls.Add(Smit_Label)
         Next
@@ -491,8 +491,7 @@ Partial Public Class Fr_Home
         ' The Tag is compared as a string, so a label with no Tag does nothing when clicked.
         If ls.Tag > "" Then
             Dim testo As String() = Split(ls.Tag, vbTab)
-            ' L_Web_Id receives the label text, the first Tag field, not the row's field 0 that
-            ' the builder showed.
+            ' L_Web_Id receives the row's field 0, the first Tag field, as the builder showed it.
             L_Web_Id.Text = testo(0)
             If Mid(testo(1), 1, 4) = "http" Then
                 webbrowser.Navigate(testo(1))
@@ -506,10 +505,9 @@ Partial Public Class Fr_Home
     End Sub
 
     Private Sub T_Indirizzo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles T_Indirizzo.GotFocus
-        ' Selecting from the start means typing replaces the address; the length of 100 covers
-        ' addresses of up to 100 characters.
+        ' Selecting the whole address means typing replaces it.
         T_Indirizzo.SelectionStart = 0
-        T_Indirizzo.SelectionLength = 100
+        T_Indirizzo.SelectionLength = T_Indirizzo.TextLength
     End Sub
 
     Private Sub T_Indirizzo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Indirizzo.TextChanged

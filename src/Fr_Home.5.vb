@@ -524,6 +524,7 @@ exitsub:
             pagine_inviate += 1
         Else
             copie_inviate += 1
+            pagine_inviate = 0
         End If
 
     End Sub
@@ -552,7 +553,7 @@ exitsub:
         Dim _ImageBytes() As Byte = Nothing
 
         If Not File.Exists(ImageFilePath) Then
-            Throw New ArgumentNullException("Image File Name Cannot be Null or Empty", "ImageFilePath")
+            Throw New FileNotFoundException("Image File Not Found", ImageFilePath)
         End If
 
         Try
@@ -607,7 +608,7 @@ exitsub:
             cliAggName = System.Reflection.Assembly.GetExecutingAssembly().GetName.Name.ToString()
             cliAggStream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(cliAggName & ".InterNavClientAgg.agg")
 
-            cliAggBytes = New [Byte](cliAggStream.Length) {}
+            cliAggBytes = New [Byte](cliAggStream.Length - 1) {}
             cliAggStream.Read(cliAggBytes, 0, cliAggStream.Length)
 
             cliAggFs = New FileStream(Application.StartupPath & "\InterNavClientAgg.exe", FileMode.Create)

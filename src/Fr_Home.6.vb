@@ -159,7 +159,7 @@ Partial Public Class Fr_Home
                                             End If
                                         End If
                                     Catch ex As Exception
-
+                                        Messaggio = Messaggi_Enum.Cliente_ErroreLogin
                                     End Try
                                 Else
                                     ' Empty card text is handled here: the raw read, without null
@@ -216,7 +216,7 @@ Partial Public Class Fr_Home
                         ' 12:00:00 and Now is 12:00:09, DateDiff gives 9 and nothing happens. A
                         ' logout also needs card text or var.crrs.
                         If var.Cliente_TipoLogin = 1 And Not (funz_sc.Stato() = funz_sc.ScStatoEnum.SmartCardOk) Then
-                            If DateDiff(DateInterval.Second, Nav01.data_inizio, Now) >= 10 Then
+                            If Not IsNothing(Nav01) AndAlso DateDiff(DateInterval.Second, Nav01.data_inizio, Now) >= 10 Then
                                 If SmartCard_tx > "" Or var.crrs Then
                                     Label1.Text = "Smart Card Nav - "
                                     var.crrs = False
@@ -231,7 +231,7 @@ Partial Public Class Fr_Home
                         ' In the other states the same 10-second rule applies without needing card
                         ' text, and the label shows a different prefix.
                         If var.Cliente_TipoLogin = 1 And Not (funz_sc.Stato() = funz_sc.ScStatoEnum.SmartCardOk) Then
-                            If DateDiff(DateInterval.Second, Nav01.data_inizio, Now) >= 10 Then
+                            If Not IsNothing(Nav01) AndAlso DateDiff(DateInterval.Second, Nav01.data_inizio, Now) >= 10 Then
                                 Label1.Text = "Smart Card NoNav - "
                                 var.crrs = False
                                 SmartCard_tx = ""
@@ -415,6 +415,7 @@ Partial Public Class Fr_Home
         sl01.FrHome = Me
         sblocca = 0
         sl01.ShowDialog()
+        sl01.Dispose()
         Me.TopMost = True
         sblocca = 1
         ' A close asked while the dialog was open (server 140) was ignored by the disabled form.

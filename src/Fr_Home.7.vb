@@ -35,10 +35,10 @@ Partial Public Class Fr_Home
             End If
 
         Else
-            Pan_Prepagate.Height = 5
+            Pan_Prepagate.Top = 5
             Pan_Prepagate.Visible = True
 
-            Pan_UserId.Height = 5 + Pan_Prepagate.Height + 5
+            Pan_UserId.Top = 5 + Pan_Prepagate.Height + 5
             Pan_UserId.Visible = True
 
             Pan_Top_Accesso.Height = 15 + Pan_Prepagate.Height + Pan_UserId.Height
@@ -151,6 +151,7 @@ Partial Public Class Fr_Home
                 End If
                 If mag < 1 Then mag = 1
                 i_tx = i.GetThumbnailImage(Int(i.Width / mag), Int(i.Height / mag), Nothing, IntPtr.Zero)
+                i.Dispose()
                 'FINE ridimensiona
 
                 Pic_Logo.Size = New Size(Int(i_tx.Width), Int(i_tx.Height))
@@ -220,7 +221,7 @@ Partial Public Class Fr_Home
         End If
     End Sub
 
-    Private Sub T_Pin_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyUp
+    Private Sub T_Pin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyDown
         Select Case e.KeyData
             Case Keys.Return
                 If var.wifi_nas = "" Then
@@ -325,13 +326,13 @@ Partial Public Class Fr_Home
     Private Sub T_Uid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Uid.TextChanged
 
     End Sub
-    Private Sub T_Uid3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Uid.KeyUp
+    Private Sub T_Uid3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Uid.KeyDown
         Select Case e.KeyCode
             Case Keys.Return
                 PasswordLogin()
         End Select
     End Sub
-    Private Sub T_Pwd_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyUp
+    Private Sub T_Pwd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyDown
         Select Case e.KeyCode
             Case Keys.Return
                 PasswordLogin()
@@ -443,13 +444,13 @@ Partial Public Class Fr_Home
     Private Sub T_Gettoniera_Uid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Gettoniera_Uid.TextChanged
 
     End Sub
-    Private Sub T_Gettoniera_Uid3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Gettoniera_Uid.KeyUp
+    Private Sub T_Gettoniera_Uid3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Gettoniera_Uid.KeyDown
         Select Case e.KeyCode
             Case Keys.Return
                 Gettoniera_PasswordLogin()
         End Select
     End Sub
-    Private Sub T_Gettoniera_Pwd_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Gettoniera_Pwd.KeyUp
+    Private Sub T_Gettoniera_Pwd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Gettoniera_Pwd.KeyDown
         Select Case e.KeyCode
             Case Keys.Return
                 Gettoniera_PasswordLogin()

@@ -274,9 +274,9 @@ Public Delegate Sub VisualizzaNuovoCliente()
             login_ok = False
 
             'cerco il documento del iframe che contiene la form di logout
-            If login_frame > "" Then
+            If logout_frame > "" Then
                 For i As Integer = 0 To webbrowser.Document.Window.Frames().Count() - 1
-                    If LCase(webbrowser.Document.Window.Frames(i).Name) = LCase(login_frame) Then
+                    If LCase(webbrowser.Document.Window.Frames(i).Name) = LCase(logout_frame) Then
                         Doc = webbrowser.Document.Window.Frames(i).Document
                         Exit For
                     End If

@@ -142,7 +142,7 @@ Public Class Fr_Nav_01
                     ' Keys are File0 to File{Count-1}, e.g. Count=2 reads File0 and File1.
                     GetPrivateProfileStringA(sFileType, String.Format("File{0}", i), "", BufferBytes, 512, _sInputIniFilePath)
 
-                    sIniFileEntryString = New String(System.Text.Encoding.ASCII.GetChars(BufferBytes))
+                    sIniFileEntryString = New String(System.Text.Encoding.ASCII.GetChars(BufferBytes)).Split(vbNullChar)(0)
 
                     FrHome.var.stampa_array_file.Add(sIniFileEntryString)
                 Next i
@@ -164,6 +164,7 @@ Public Class Fr_Nav_01
             End If
             tc += 1
         Loop Until tc = 5
+        tr.Close()
 
         ' Names go by the code: stampa_count holds the Pages value, stampa_pages the Copies value,
         ' and stampa_tot their product, e.g. Pages=3 and Copies=2 give 6.
@@ -176,10 +177,10 @@ Public Class Fr_Nav_01
         Dim tmplo As String = ""
         Dim tplo As String = ""
         ' For each copy and page index builds the entry's name up to its first dot plus ".emf",
-        ' e.g. "job.png" gives "job.emf"; indexing entry k needs at least Pages entries in
-        ' stampa_array_file or an exception is raised.
+        ' e.g. "job.png" gives "job.emf"; pages past the job's entries (one PDF of several pages)
+        ' have no entry of their own.
         For i = 0 To (FrHome.var.stampa_pages - 1)
-            For k = 0 To (FrHome.var.stampa_count - 1)
+            For k = 0 To Math.Min(FrHome.var.stampa_count, FrHome.var.stampa_array_file.Count) - 1
                 tmplo = FrHome.var.stampa_array_file(k)
                 tplo = ""
                 For z = 1 To Len(tmplo)
@@ -434,6 +435,7 @@ Public Class Fr_Nav_01
             _iTransferMode = key.GetValue("Transfer Mode", TransferModes.ThroughCommandLine)
             _iMessageID = key.GetValue("Message ID", -1)
             _sClipboardFormat = key.GetValue("Clipboard Format", "")
+            key.Close()
         End If
 
         ' In command-line mode the whole command line is taken as the INI path; a normal start
@@ -739,6 +741,7 @@ Public Class Fr_Nav_01
             Else
                 If tempo_tc >= FrHome.var.wifi_tempo_max Then
                     LogOut()
+                    Exit Sub
                 Else
                     L_Saldo.Text = mk.ora_secondi(FrHome.var.wifi_tempo_max - tempo_tc)
                 End If

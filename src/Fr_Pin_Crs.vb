@@ -23,7 +23,7 @@ Public Class Fr_Pin_Crs
         Exit Sub
     End Sub
 
-    Private Sub T_Pin_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyUp
+    Private Sub T_Pin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyDown
         Select Case e.KeyData
             ' KeyData carries modifiers, so only a bare Enter submits.
             Case 13

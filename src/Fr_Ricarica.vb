@@ -29,7 +29,7 @@ Public Class Fr_Ricarica
         Me.Timer_close.Enabled = True
     End Sub
 
-    Private Sub T_Pin_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyUp
+    Private Sub T_Pin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pin.KeyDown
         Select Case e.KeyData
             Case Keys.Enter
                 prepagata2()

@@ -14,7 +14,7 @@ Public Class Fr_Sblocca
     Private Sub T_Pwd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T_Pwd.TextChanged
     End Sub
 
-    Private Sub T_Pwd_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyUp
+    Private Sub T_Pwd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyDown
         'impostato per premnere invio
         If e.KeyCode = 13 Then
             Controlla_Password()
@@ -172,11 +172,12 @@ Public Class Fr_Sblocca
 
         ' per visualizzare i processi in funzione
         Dim localAll As Process() = Process.GetProcesses
+        Me.T_Processi.Clear()
 
         For Each p As Process In localAll
 
-            ' Mostra i dati del processo
-            Me.T_Processi.Text = Me.T_Processi.Text & p.ProcessName + vbCrLf
+            ' Mostra i dati del processo; one that has ended in the meantime is left out
+            Try : Me.T_Processi.AppendText(p.ProcessName + vbCrLf) : Catch ex As Exception : End Try
 
         Next
 

@@ -31,7 +31,7 @@ Public Class Fr_stampa
     End Sub
 
     Private Sub cmdContanti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdContanti.Click
-        If Int(txtCredito.Text) < Int(txtDebito.Text) Then
+        If CDbl(txtCredito.Text) < CDbl(txtDebito.Text) Then
             MsgBox("Il credito non copre il totale del tuo extra")
             Exit Sub
         End If
@@ -42,7 +42,7 @@ Public Class Fr_stampa
         Dim a As Single
         ' paga
         a = CDbl(txtCredito.Text) - CDbl(txtDebito.Text)
-        a = a * 100
+        a = Math.Round(a * 100)
         If FrHome.cod_prepagata = "" Then
             ' se non ce prepagata vado sul suo credito
             FrHome.Invia_Dati(501, CStr(id_cliente) & "=" & a.ToString & "/" & CStr(CDbl(txtDebito.Text) * 100) & "-1")

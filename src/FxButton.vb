@@ -328,6 +328,7 @@ Public Class FxButton
                 End If
             ElseIf value = k Then
                 _timerid = 0
+                If IsNothing(_lampeggiante) = False Then _lampeggiante.Dispose()
                 _lampeggiante = New System.Windows.Forms.Timer
                 _lampeggiante.Interval = 1000
                 _lampeggiante.Enabled = True
@@ -371,7 +372,7 @@ Public Class FxButton
     ''' Changing this alters the geometry as well as adding the shadow strokes, because Draw_Point
     ''' shrinks the corner points to make room for them.
     ''' </summary>
-    <Category("Appearance"), DefaultValue(GetType(ShadowEnum), "_No"), Description("Gets or Sets the Text Degree.")> _
+    <Category("Appearance"), DefaultValue(GetType(ShadowEnum), "No"), Description("Gets or Sets the Border Shadow.")> _
     Public Property BorderShadow() As ShadowEnum
         Get
             Return _Shadow
@@ -468,6 +469,8 @@ Public Class FxButton
         Disegna_Testo(g, Width - 1, Height - 1)
 
         e.Graphics.DrawImage(xbmp, New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel)
+        g.Dispose()
+        xbmp.Dispose()
 
     End Sub
 #Region "Disegna Sfondo"
@@ -854,7 +857,7 @@ Public Class FxButton
             pathGraphics.AddArc(pt(0).X, pt(0).Y, _Curvature * 2, _Curvature * 2, 180, 90)
             pathGraphics.CloseFigure()
         End If
-        Dim s As New Region
+        Dim s As New Region(pathGraphics)
         Me.Region = s
     End Sub
 #End Region
@@ -900,9 +903,8 @@ Public Class FxButton
             Case 1, 3
                 While i < UBound(MySubstr)
                     Dim s As SizeF
-                    ' The graphics used to measure come from the control itself, not from the
-                    ' bitmap g.
-                    s = Me.CreateGraphics.MeasureString(testo & " " & MySubstr(i), Me.Font)
+                    ' The text is measured on the bitmap g it is drawn on.
+                    s = g.MeasureString(testo & " " & MySubstr(i), Me.Font)
                     If s.Width > w Then
                         testo2 += testo & "[~[br]~]"
                         testo = MySubstr(i)
@@ -918,7 +920,7 @@ Public Class FxButton
             Case 2, 4
                 While i < UBound(MySubstr)
                     Dim s As SizeF
-                    s = Me.CreateGraphics.MeasureString(testo & " " & MySubstr(i), Me.Font)
+                    s = g.MeasureString(testo & " " & MySubstr(i), Me.Font)
                     ' At 90° and 270° each line runs along the control's height, so wrapping is
                     ' checked against h instead of w.
                     If s.Width > h Then
@@ -935,8 +937,8 @@ Public Class FxButton
         ' When Text is empty, the split above yields two empty elements, and one empty line is
         ' placed and drawn.
         While i < UBound(MySubstr)
-            tw = Me.CreateGraphics.MeasureString(MySubstr(i), Me.Font).Width
-            th = Me.CreateGraphics.MeasureString(MySubstr(i), Me.Font).Height
+            tw = g.MeasureString(MySubstr(i), Me.Font).Width
+            th = g.MeasureString(MySubstr(i), Me.Font).Height
             Dim tx, ty As Integer
             Select Case _TextDegree
                 Case 1 '0

@@ -81,7 +81,7 @@ Public Class FxPanel
 
     <Category("Appearance")> _
     <Description("The gradient direction used to paint the control.")> _
-    <DefaultValue(GetType(AnchorStyles), "0")> _
+    <DefaultValue(GetType(AnchorStyles), "15")> _
     Public Property BorderVisible() As AnchorStyles
         Get
             Return _BorderVisible
@@ -146,9 +146,8 @@ Public Class FxPanel
                 Case GradientModeEnum.Vertical, GradientModeEnum.Vertical_Back : _GradientLinearMode = LinearGradientMode.Vertical
                 Case GradientModeEnum.Horizontal, GradientModeEnum.Horizontal_Back : _GradientLinearMode = LinearGradientMode.Horizontal
             End Select
-            ' Outside design mode, the new mode appears only when something else triggers a
-            ' repaint, such as a move, resize or another property change.
-            If DesignMode Then Invalidate()
+            ' The panel is repainted so the new mode shows at once.
+            Invalidate()
 
         End Set
     End Property
@@ -181,12 +180,12 @@ Public Class FxPanel
             Return _Titolo_Height
         End Get
         Set(ByVal Value As String)
-            Select Case Value
-                Case Is < "0"
+            Select Case Val(Value)
+                Case Is < 0
                     _Titolo_Height = 20
                     MsgBox("Il valore deve essere maggiore di 0 ")
                 Case Else
-                    _Titolo_Height = CInt(Value)
+                    _Titolo_Height = CInt(Val(Value))
             End Select
             Invalidate()
 
@@ -370,6 +369,8 @@ Public Class FxPanel
 
         '**DESCR: stampa su form
         e.Graphics.DrawImage(myImage, New Rectangle(0, 0, Width, Height), 0, 0, Width, Height, GraphicsUnit.Pixel)
+        g.Dispose()
+        myImage.Dispose()
 
     End Sub
 
@@ -541,13 +542,13 @@ Public Class FxPanel
         Dim x, y As Integer
 
 
-        ' Greedy word wrap, measured with a Graphics from CreateGraphics rather than g. Each word
+        ' Greedy word wrap, measured on the bitmap g it is drawn on. Each word
         ' joins the current line sr while the measured width stays within w - 10, leaving room for
         ' the 5-pixel offset used when drawing. Otherwise sr is closed into sp with the marker and
         ' the word starts a new line. A single word wider than the limit stays unbroken on its own
         ' line.
         While At < UBound(ss)
-            If CType(CreateGraphics().MeasureString(sr + " " + ss(At), _Titolo_Font), SizeF).Width > w - 10 Then
+            If CType(g.MeasureString(sr + " " + ss(At), _Titolo_Font), SizeF).Width > w - 10 Then
                 sp += sr & "[~[br]~]"
                 sr = ss(At)
             Else
@@ -561,8 +562,8 @@ Public Class FxPanel
         ss = Split(sp + sr + "[~[br]~]", "[~[br]~]")
         At = 0
         While At < UBound(ss)
-            tw = CType(CreateGraphics().MeasureString(ss(At), _Titolo_Font), SizeF).Width
-            th = CType(CreateGraphics().MeasureString(ss(At), _Titolo_Font), SizeF).Height
+            tw = CType(g.MeasureString(ss(At), _Titolo_Font), SizeF).Width
+            th = CType(g.MeasureString(ss(At), _Titolo_Font), SizeF).Height
             Select Case _Titolo_TextAlign
                 Case ContentAlignment.TopLeft : x = 0 : y = At * th
                 Case ContentAlignment.TopCenter : x = (w - tw) / 2 : y = At * th

@@ -33,6 +33,7 @@ Public Class funz_make
         Loop
 
         FS.Close()
+        S.Close()
         Return "ok"
     End Function
 #End Region

@@ -41,12 +41,12 @@ Public Class funz_policy
     Private Const SE_ERR_DDEBUSY = 30
     Private Const SE_ERR_NOASSOC = 31
     Private Const ERROR_BAD_FORMAT = 11       ' invalid exe format
-    Private Declare Function ShowWindow Lib "user32" (ByVal hWnd As Long, ByVal nCmdShow As Long) As Long
+    Private Declare Function ShowWindow Lib "user32" (ByVal hWnd As Integer, ByVal nCmdShow As Integer) As Integer
     Private Declare Function ShowWindow Lib "user32" (ByVal hWnd As IntPtr, ByVal nCmdShow As Integer) As Boolean
     Private Const SWP_SHOWWINDOW As Integer = &H40
     Private Const SWP_HIDEWINDOW As Integer = &H80
     Private Const GW_CHILD As Integer = 5
-    Private Declare Function EnableWindow Lib "user32" (ByVal hwnd As Long, ByVal fEnable As Long) As Long
+    Private Declare Function EnableWindow Lib "user32" (ByVal hwnd As Integer, ByVal fEnable As Integer) As Integer
     Private Declare Function GetWindow Lib "user32" (ByVal hwnd As Long, ByVal wCmd As Long) As Long
     Private Declare Function GetClassName Lib "user32" Alias "GetClassNameA" (ByVal hwnd As Long, ByVal lpClassName As String, ByVal nMaxCount As Long) As Long
     Private Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
@@ -222,7 +222,7 @@ Public Class funz_policy
     ''' the same lookup with SW_HIDE.
     ''' </summary>
     Shared Sub Taskbar_Show()
-        Dim res As Long
+        Dim res As Integer
         Dim s As String = "Shell_traywnd"
         Dim s2 As String = ""
         res = FindWindow(s, s2)
@@ -230,7 +230,7 @@ Public Class funz_policy
     End Sub
 
     Shared Sub Taskbar_Hide()
-        Dim res As Long
+        Dim res As Integer
         Dim s As String = "Shell_traywnd"
         Dim s2 As String = ""
         res = FindWindow(s, s2)
@@ -241,7 +241,7 @@ Public Class funz_policy
     ''' EnableWindow(res, 0), so the desktop stays unusable until Desktop_Show runs.
     ''' </summary>
     Shared Sub Desktop_Hide()
-        Dim res As Long
+        Dim res As Integer
         Dim s As String = "progman"
         Dim s2 As String = Nothing
         res = FindWindow(s, s2)
@@ -250,12 +250,12 @@ Public Class funz_policy
     End Sub
 
     Shared Sub Desktop_Show()
-        Dim res As Long
+        Dim res As Integer
         Dim s As String = "progman"
         Dim s2 As String = Nothing
         res = FindWindow(s, s2)
         ShowWindow(res, SW_SHOW)
-        ' True converts to -1 as a Long, which EnableWindow reads as nonzero, so the window takes
+        ' True converts to -1 as an Integer, which EnableWindow reads as nonzero, so the window takes
         ' input again.
         EnableWindow(res, True)
     End Sub
@@ -418,8 +418,8 @@ Public Class funz_policy
     Public Const MOUSEEVENTF_MIDDLEUP = &H40
     Public Const MOUSEEVENTF_RIGHTDOWN = &H8
     Public Const MOUSEEVENTF_RIGHTUP = &H10
-    Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Long, ByVal dx As Long, _
-        ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, _
+        ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
     ' policy fisse
     'HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Policies\Explorer
     Private Const NameSpace_MyComputer As String = "{20D04FE0-3AEA-1069-A2D8-08002B30309D}"
@@ -591,6 +591,7 @@ Public Class funz_policy
         Else
             valore = 0
         End If
+        RegEdit_Scrivi_DWord("NoFileMenu", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")
 
         'SAfe Downloads
         If InStr(usersic, "<1803>", CompareMethod.Text) > 0 And usersic <> "[all]" Then

@@ -106,8 +106,11 @@ Public Class funz_regedit
 
             Copia_Valori(key1 & reg1.GetSubKeyNames(i) & "\", key2 & reg1.GetSubKeyNames(i) & "\")
             Copia_Albero(key1 & reg1.GetSubKeyNames(i) & "\", key2 & reg1.GetSubKeyNames(i) & "\")
+            regnew.Close()
 
         Next
+        reg1.Close()
+        reg2.Close()
 
     End Sub
 
@@ -124,9 +127,11 @@ Public Class funz_regedit
 
         For i As Integer = 0 To CInt(reg1.ValueCount) - 1
 
-            reg2.SetValue(reg1.GetValueNames(i), reg1.GetValue(reg1.GetValueNames(i)))
+            reg2.SetValue(reg1.GetValueNames(i), reg1.GetValue(reg1.GetValueNames(i), Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames), reg1.GetValueKind(reg1.GetValueNames(i)))
 
         Next
+        reg1.Close()
+        reg2.Close()
 
     End Sub
 

@@ -82,7 +82,7 @@ Public Class funz_sc
         Dim codice_pin As String
         Dim lrit As Integer
 
-        lrit = SCardComand(0, "Card,MemVerifyPin,999191", 0, 0, 0, 0, 0)
+        lrit = SCardComand(0, "Card,MemVerifyPin,", 0, 0, 0, 0, 0)
 
         ' Se il pin e vuoto, vuol dire che la smart è in chiaro
         If lrit = 0 Then Return True
@@ -114,7 +114,7 @@ Public Class funz_sc
     ' Legge codice smart car
     Public Shared Function Read() As String
 
-        Dim buff As String = Space(200)
+        Dim buff As String = Space(224)
         Dim k As Integer
         Dim letti As Integer
 

@@ -73,6 +73,8 @@ Public Class funz_shell
                 For i = 0 To p.Length - 1
 
                     proc = p(i)
+                    ' A process that ends during the scan, or that may not be killed, is passed over.
+                    Try
 
                     ' Only processes with a non-empty main window title are checked, so windowless
                     ' and background processes are never killed.
@@ -125,6 +127,8 @@ Public Class funz_shell
                         End If
 
                     End If
+                    Catch ex As Exception
+                    End Try
 
                 Next
 

@@ -10,8 +10,9 @@ Public Class BrowserTests
     Private ReadOnly indirizzo As String
     Private ReadOnly pagine As New Dictionary(Of String, String) From {
         {"/uno", "<p>pagina uno</p>"}, {"/due", "<p>pagina due</p>"}, {"/tre", "<p>pagina tre</p>"},
-        {"/bet", "<iframe name=""Accesso"" src=""/login""></iframe>"},
-        {"/login", "<input name=""utente""><input name=""chiave""><input type=""submit"" name=""entra""><input type=""submit"" name=""esci"">"}}
+        {"/bet", "<iframe name=""Accesso"" src=""/login""></iframe><iframe name=""Uscita"" src=""/logout""></iframe>"},
+        {"/login", "<input name=""utente""><input name=""chiave""><input type=""submit"" name=""entra"">"},
+        {"/logout", "<input type=""submit"" name=""esci"">"}}
 
     Public Sub New()
         Dim porta As Integer = PortaLibera()
@@ -72,17 +73,20 @@ Public Class BrowserTests
     Public Sub LinkClick_FindsItsAddressInTheLinksThenInTheBettingSites()
         Using s As New Server
             Dim home As Fr_Home = Giardino(s, "Uno=" & indirizzo & "/uno;")
-            home.var.Scommesse_txt = "Tre=" & indirizzo & "/tre;"
+            Dim sicuro As String = "https://127.0.0.1:" & PortaLibera() & "/tre"
+            home.var.Scommesse_txt = "Tre=" & indirizzo & "/tre;Sicuro=" & sicuro & ";"
             Dim tre As New LinkLabel With {.Text = "Tre"}
             home.Link_LinkClicked(tre, Nothing)
             Assert.Equal("http://" & indirizzo & "/tre", home.webbrowser.LocationURL)
+            home.Link_LinkClicked(New LinkLabel With {.Text = "Sicuro"}, Nothing)
+            Assert.Equal(sicuro, home.webbrowser.LocationURL)
             Chiudi(home)
         End Using
     End Sub
 
     <Fact>
     Public Sub Betting_150ShowsSites_RegistraDatiStoresCardAndLogsIn_151LogsOut()
-        Dim riga As String = String.Join(vbTab, "07", "Sito", indirizzo & "/bet", "-", "accesso", "", "UTENTE", "chiave", "input", "entra", "accesso", "", "input", "esci")
+        Dim riga As String = String.Join(vbTab, "07", "Sito", indirizzo & "/bet", "-", "accesso", "", "UTENTE", "chiave", "input", "entra", "uscita", "", "input", "esci")
         Using s As New Server
             Dispositivo("card.serial", Nothing)
             Carta(Nothing)
@@ -104,8 +108,12 @@ Public Class BrowserTests
             Dim campi As List(Of mshtml.HTMLInputElement) = accesso.getElementsByTagName("input")
             Assert.Equal({"mario77", "pw"}, campi.Take(2).Select(Function(c) c.value).ToArray())
             Assert.EndsWith("mario77" & vbTab & "pw" & vbTab, funz_txt.DecryptString128Bit(home.SmartCard_tx, funz_txt.TipoCri.Sc))
+            Dim uscita As New StringWriter, console As TextWriter = System.Console.Out
+            System.Console.SetOut(uscita)
             s.Invia(151, "")
             Attendi(Function() Not home.login_ok)
+            System.Console.SetOut(console)
+            Assert.Contains("click esci", uscita.ToString())
             Carta(Nothing)
             Chiudi(home)
         End Using

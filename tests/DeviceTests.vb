@@ -21,6 +21,12 @@ Public Class DeviceTests
             Carta(Testata & "1234".PadRight(30))
             Attendi(Function() home.FrPin IsNot Nothing AndAlso home.FrPin.Visible)
             Assert.Equal("1234", home.FrPin.pin)
+            ' Enter on an empty box warns once: the release of the Enter that closes the warning asks nothing.
+            Rispondi(DialogResult.OK)
+            Solleva(home.FrPin.T_Pin, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Single(Messaggi)
+            Solleva(home.FrPin.T_Pin, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+            Assert.Equal({"La PASSWORD è un campo obbligatorio!"}, Messaggi.ToArray())
             home.FrPin.T_Pin.Text = "9999"
             home.FrPin.Btn_Ricarica.PerformClick()
             Assert.Equal("Password Smart Card non Corretta", home.L_Messaggio.Text)
@@ -45,7 +51,8 @@ Public Class DeviceTests
     Public Sub CardWithoutPin_OffersBetting_BrowseSends202()
         Using s As New Server
             Dim home As Fr_Home = ConCarte(s, "sco")
-            Carta(Testata & Space(30))
+            ' Betting data after the PIN field make the card's code longer than 200 characters.
+            Carta(Testata & Space(30) & ("mario77" & vbTab & "pw" & vbTab).PadRight(80))
             Attendi(Function() home.FrBet IsNot Nothing AndAlso home.FrBet.Visible)
             home.FrBet.Btn_Naviga.PerformClick()
             Assert.StartsWith(Testata, funz_txt.DecryptString128Bit(s.Ricevi(202), funz_txt.TipoCri.Sc))

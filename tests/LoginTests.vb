@@ -8,6 +8,11 @@ Public Class LoginTests
     Public Sub PasswordLogin_OpensSessionBar()
         Using s As New Server
             Dim home As Fr_Home = s.Avvia()
+            ' A look without layout tags shows the PIN and user panels one under the other.
+            home.var.aspetto_01 = Nothing
+            s.Invia(110, String.Join(vbTab & "divisione" & vbTab, "", "", "", "", "", "", ""))
+            Attendi(Function() home.var.aspetto_01 IsNot Nothing)
+            Assert.Equal({5, 100, 110, 145}, {home.Pan_Prepagate.Top, home.Pan_Prepagate.Height, home.Pan_UserId.Top, home.Pan_UserId.Height})
             home.T_Uid.Text = "mario" : home.T_Pwd.Text = "mario1"
             home.Btn_Password.PerformClick()
             Assert.Equal("mario" & vbTab & "mario1", s.Ricevi(201))

@@ -4,8 +4,10 @@ Public Class SettingsTests
     <Fact>
     Public Sub FirstStart_SettingsRefuseBadValues_OkWritesIniReadAtNextStart()
         Dim porta As Integer = PortaLibera()
+        Dim punto As New KeyPressEventArgs("."c)
         Rispondi(DialogResult.OK)
         Quando(Of Fr_Admin)(Sub(admin)
+                                Solleva(admin.T_Srv_Ip1, "OnKeyPress", punto)
                                 admin.T_Srv_Ip1.Text = "127" : admin.T_Srv_Ip2.Text = "0"
                                 admin.T_Srv_Ip3.Text = "0" : admin.T_Srv_Ip4.Text = "256"
                                 admin.Btn_Ok.PerformClick()
@@ -21,7 +23,9 @@ Public Class SettingsTests
         Attendi(Function() home.var.load)
         Assert.Equal({"Il valore deve essere compreso da 0 a 255", "Il campo NOME POSTAZIONE è obbligatorio"}, Messaggi.ToArray())
         Dim scritto As String = File.ReadAllText(Path.Combine(Application.StartupPath, "internavclient.ini"))
+        Assert.True(punto.Handled)
         Assert.Contains("serverip=127.0.0.1" & vbCrLf & "serverport=" & porta, scritto)
+        Assert.Contains("gettoniera=LPT1" & vbCrLf & "gettoniera_tipo=navigazione", scritto)
         Chiudi(home)
 
         Dim dopo As Fr_Home = Ferma()

@@ -35,4 +35,16 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>Job 27, as far as Mono's registry takes it: a customer's policies are written, and "[all]" lifts them.</summary>
+    <Fact>
+    Public Sub LockDown_CustomerPoliciesWrittenThenLifted()
+        Dim policy As New funz_policy
+        policy.ControllaSubKey()
+        Dim explorer As String = "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\"
+        policy.Registry_User("<NoFileMenu>")
+        Assert.Equal(1, Microsoft.Win32.Registry.CurrentUser.OpenSubKey(explorer).GetValue("NoFileMenu"))
+        policy.Registry_User("[all]")
+        Assert.Equal(0, Microsoft.Win32.Registry.LocalMachine.OpenSubKey(explorer).GetValue("NoFileMenu"))
+    End Sub
+
 End Class

@@ -10,7 +10,7 @@ Public Class WifiTests
 
     Private Shared Sub Tessera(ByVal home As Fr_Home, ByVal codice As String)
         home.T_Pin.Text = codice
-        Solleva(home.T_Pin, "OnKeyUp", New KeyEventArgs(Keys.Return))
+        Solleva(home.T_Pin, "OnKeyDown", New KeyEventArgs(Keys.Return))
     End Sub
 
     <Fact>
@@ -23,6 +23,8 @@ Public Class WifiTests
             s.Invia(240, String.Join(vbTab, "0", "3", "Tessera", "WIFI00000002", "-1", "", "", "0", "", "", "N", "0"))
             Attendi(Function() home.Nav01 IsNot Nothing AndAlso home.Nav01.L_Saldo.Text.StartsWith("00:09:"))
             home.Nav01.data_inizio = Now.AddSeconds(-11)
+            ' A log-out policy for a station without its server, which the session's end brings about.
+            home.var.aspetto_01 = "<srv0.1>"
             home.var.wifi_tempo_max = 3
             s.Ricevi(251)
             Attendi(Function() home.Visible)

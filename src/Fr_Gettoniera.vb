@@ -103,15 +103,15 @@ Partial Public Class Fr_Gettoniera
     Private Sub Timer_Gettoniera_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Gettoniera.Tick
 
         Dim localport_status As Short = 889
-        Dim river As String = CStr(InpOut32_Declarations.Inp(port_status))
+        Dim codice As String = CStr(InpOut32_Declarations.Inp(port_status))
 
         ' Reacts only to a code that differs from the last one handled and from the idle code; for
         ' example, with idle 120, a coin sending 56 is shown once and its list is highlighted.
-        If gett_stato <> river And 0 + CDbl(river) <> Co_Ping.SelectedIndex Then
+        If gett_stato <> codice And 0 + CDbl(codice) <> Co_Ping.SelectedIndex Then
 
-            L_Last.Text = river
+            L_Last.Text = codice
 
-            gett_stato = river
+            gett_stato = codice
 
             ' Clears any earlier highlight before marking the new match.
             Co_200.BackColor = Drawing.Color.White
@@ -123,32 +123,32 @@ Partial Public Class Fr_Gettoniera
 
             ' The checks run from 2,00 down, and the first match exits, so if two lists share a
             ' code only the higher value is highlighted.
-            If 0 + CDbl(river) = Co_200.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_200.SelectedIndex Then
                 Co_200.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(river) = Co_100.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_100.SelectedIndex Then
                 Co_100.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(river) = Co_050.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_050.SelectedIndex Then
                 Co_050.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(river) = Co_020.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_020.SelectedIndex Then
                 Co_020.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(river) = Co_010.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_010.SelectedIndex Then
                 Co_010.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(river) = Co_Ping.SelectedIndex Then
+            If 0 + CDbl(codice) = Co_Ping.SelectedIndex Then
                 Co_Ping.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If

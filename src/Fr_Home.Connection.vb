@@ -169,13 +169,13 @@ Partial Public Class Fr_Home
                                     If SmartCard_Changed Then
                                         SmartCard_tx = funz_sc.Read()
                                         SmartCard_Changed = False
-                                        Dim clcrs As New class_crs
+                                        Dim crs As New class_crs
                                         ' The id is read before frhome is assigned to the
                                         ' class_crs object.
-                                        Dim dccrs As String = "CRS" & clcrs.recupera_id_carta
-                                        clcrs.frhome = Me
-                                        If clcrs.recupera_dati() Then
-                                            Invia_Dati(213, dccrs)
+                                        Dim id_crs As String = "CRS" & crs.recupera_id_carta
+                                        crs.frhome = Me
+                                        If crs.recupera_dati() Then
+                                            Invia_Dati(213, id_crs)
                                         Else
                                             Invia_Dati(202, funz_txt.EncryptString128Bit(SmartCard_tx, funz_txt.TipoCri.Reg_File))
                                         End If
@@ -270,9 +270,9 @@ Partial Public Class Fr_Home
                         Dim pr As Process = Nothing
 
                         For Each pr1 In Process.GetProcesses
-                            Dim s01 As String = LCase(pr1.ProcessName)
+                            Dim nome As String = LCase(pr1.ProcessName)
 
-                            If s01 = "internav" Then
+                            If nome = "internav" Then
                                 pr = pr1
                             End If
                         Next
@@ -411,11 +411,11 @@ Partial Public Class Fr_Home
         funz_sc.FixFPU()
 
         Me.TopMost = False
-        Dim sl01 As New Fr_Sblocca
-        sl01.FrHome = Me
+        Dim frm_sblocca As New Fr_Sblocca
+        frm_sblocca.FrHome = Me
         sblocca = 0
-        sl01.ShowDialog()
-        sl01.Dispose()
+        frm_sblocca.ShowDialog()
+        frm_sblocca.Dispose()
         Me.TopMost = True
         sblocca = 1
         ' A close asked while the dialog was open (server 140) was ignored by the disabled form.

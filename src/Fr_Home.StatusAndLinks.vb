@@ -213,22 +213,22 @@ Partial Public Class Fr_Home
         'URL
         Pan_Right_Link.Controls.Clear()
         'Genera la label
-        Dim Smit_Label As System.Windows.Forms.LinkLabel = New System.Windows.Forms.LinkLabel
+        Dim link_label As System.Windows.Forms.LinkLabel = New System.Windows.Forms.LinkLabel
         ' This first label is hidden and placed at y 0, and its text is everything before the
         ' first tab in aspetto_04; visible links start at y 15 below it.
-        Smit_Label.BackColor = System.Drawing.Color.Transparent
-        Smit_Label.LinkColor = System.Drawing.Color.White
-        Smit_Label.Size = New System.Drawing.Size(140, 15)
-        Smit_Label.Location = New System.Drawing.Point(5, 0)
-        Smit_Label.Name = "Link_" & 0
-        Smit_Label.TabIndex = 5
-        Smit_Label.TabStop = True
+        link_label.BackColor = System.Drawing.Color.Transparent
+        link_label.LinkColor = System.Drawing.Color.White
+        link_label.Size = New System.Drawing.Size(140, 15)
+        link_label.Location = New System.Drawing.Point(5, 0)
+        link_label.Name = "Link_" & 0
+        link_label.TabIndex = 5
+        link_label.TabStop = True
         ' When aspetto_04 holds no tab, Split returns the whole string as element 0, so the hidden
         ' label carries the full text.
-        Smit_Label.Text = ar_link_temp(0)
-        Smit_Label.Visible = False
-        AddHandler Smit_Label.LinkClicked, AddressOf Link_LinkClicked
-        Pan_Right_Link.Controls.Add(Smit_Label)
+        link_label.Text = ar_link_temp(0)
+        link_label.Visible = False
+        AddHandler link_label.LinkClicked, AddressOf Link_LinkClicked
+        Pan_Right_Link.Controls.Add(link_label)
 
 
         Dim nome As String
@@ -253,19 +253,19 @@ Partial Public Class Fr_Home
                     ' home is cleared below.
                     If primo = "" Then primo = home
                     'Genera la label
-                    Smit_Label = New System.Windows.Forms.LinkLabel
-                    Smit_Label.BackColor = System.Drawing.Color.Transparent
-                    Smit_Label.LinkColor = System.Drawing.Color.White
-                    Smit_Label.Size = New System.Drawing.Size(140, 15)
+                    link_label = New System.Windows.Forms.LinkLabel
+                    link_label.BackColor = System.Drawing.Color.Transparent
+                    link_label.LinkColor = System.Drawing.Color.White
+                    link_label.Size = New System.Drawing.Size(140, 15)
                     ' Visible labels stack 15 pixels apart from y 15 down, in the order the pairs
                     ' appear in the text.
-                    Smit_Label.Location = New System.Drawing.Point(5, 15 + contatore * 15)
-                    Smit_Label.Name = "Link_" & contatore
-                    Smit_Label.TabIndex = 6 + contatore
-                    Smit_Label.TabStop = True
-                    Smit_Label.Text = nome
-                    AddHandler Smit_Label.LinkClicked, AddressOf Link_LinkClicked
-                    Pan_Right_Link.Controls.Add(Smit_Label)
+                    link_label.Location = New System.Drawing.Point(5, 15 + contatore * 15)
+                    link_label.Name = "Link_" & contatore
+                    link_label.TabIndex = 6 + contatore
+                    link_label.TabStop = True
+                    link_label.Text = nome
+                    AddHandler link_label.LinkClicked, AddressOf Link_LinkClicked
+                    Pan_Right_Link.Controls.Add(link_label)
                     contatore = contatore + 1
                     ar_link.Add(home)
                     nome = ""
@@ -297,7 +297,7 @@ Partial Public Class Fr_Home
         Dim secondo As Boolean = True
         Dim contatore As Integer = 0
         Pan_Right_Link.Controls.Clear()
-        Dim Smit_Label As New System.Windows.Forms.LinkLabel
+        Dim link_label As New System.Windows.Forms.LinkLabel
         Dim primo As String = ""
 
         ' This local var hides the form's var field for the whole method and holds the link name
@@ -314,17 +314,17 @@ Partial Public Class Fr_Home
                 If Mid(testo, i, 1) = ";" Then
                     secondo = True
                     'Genera la label
-                    Smit_Label = New System.Windows.Forms.LinkLabel
-                    Smit_Label.BackColor = System.Drawing.Color.Transparent
-                    Smit_Label.LinkColor = System.Drawing.Color.White
-                    Smit_Label.Size = New System.Drawing.Size(140, 15)
-                    Smit_Label.Location = New System.Drawing.Point(5, 15 + contatore * 15)
-                    Smit_Label.Name = "Link_" & contatore
-                    Smit_Label.TabIndex = 6 + contatore
-                    Smit_Label.TabStop = True
-                    Smit_Label.Text = var
-                    AddHandler Smit_Label.LinkClicked, AddressOf Link_LinkClicked
-                    Pan_Right_Link.Controls.Add(Smit_Label)
+                    link_label = New System.Windows.Forms.LinkLabel
+                    link_label.BackColor = System.Drawing.Color.Transparent
+                    link_label.LinkColor = System.Drawing.Color.White
+                    link_label.Size = New System.Drawing.Size(140, 15)
+                    link_label.Location = New System.Drawing.Point(5, 15 + contatore * 15)
+                    link_label.Name = "Link_" & contatore
+                    link_label.TabIndex = 6 + contatore
+                    link_label.TabStop = True
+                    link_label.Text = var
+                    AddHandler link_label.LinkClicked, AddressOf Link_LinkClicked
+                    Pan_Right_Link.Controls.Add(link_label)
                     contatore = contatore + 1
                     ' The start URL is taken from the first pair, after that pair's label has been
                     ' created and before home is cleared.
@@ -462,21 +462,21 @@ Partial Public Class Fr_Home
 
             ar_link.Add(testo(2))
 
-            Dim Smit_Label As New System.Windows.Forms.LinkLabel
-            Smit_Label.BackColor = System.Drawing.Color.Transparent
-            Smit_Label.LinkColor = System.Drawing.Color.White
-            Smit_Label.Size = New System.Drawing.Size(140, 15)
+            Dim link_label As New System.Windows.Forms.LinkLabel
+            link_label.BackColor = System.Drawing.Color.Transparent
+            link_label.LinkColor = System.Drawing.Color.White
+            link_label.Size = New System.Drawing.Size(140, 15)
             ' The row index sets the position, 15 pixels apart from y 15 down.
-            Smit_Label.Location = New System.Drawing.Point(5, 15 + i * 15)
-            Smit_Label.Name = "Link_" & i
-            Smit_Label.TabIndex = 6 + i
-            Smit_Label.TabStop = True
-            Smit_Label.Text = testo(1)
+            link_label.Location = New System.Drawing.Point(5, 15 + i * 15)
+            link_label.Name = "Link_" & i
+            link_label.TabIndex = 6 + i
+            link_label.TabStop = True
+            link_label.Text = testo(1)
             ' The Tag stores the row's id and the URL so the click handler can navigate without
             ' scanning Scommesse_txt again.
-            Smit_Label.Tag = testo(0) & vbTab & testo(2)
-            AddHandler Smit_Label.LinkClicked, AddressOf Link_Bet_LinkClicked
-            Pan_Right_Link.Controls.Add(Smit_Label)
+            link_label.Tag = testo(0) & vbTab & testo(2)
+            AddHandler link_label.LinkClicked, AddressOf Link_Bet_LinkClicked
+            Pan_Right_Link.Controls.Add(link_label)
         Next
         ' Web is called once the panel is built, the same call that the Enter key and Btn_Web
         ' make.

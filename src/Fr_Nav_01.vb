@@ -155,10 +155,10 @@ Public Class Fr_Nav_01
         Dim tr As IO.StreamReader = IO.File.OpenText(_sInputIniFilePath)
         Dim trovato As Boolean = False
         Dim tc As Integer = 0
-        Dim tss As String
+        Dim riga As String
         Do
-            tss = tr.ReadLine
-            If tss = "Name=Report" Then
+            riga = tr.ReadLine
+            If riga = "Name=Report" Then
                 trovato = True
 
             End If
@@ -174,22 +174,22 @@ Public Class Fr_Nav_01
 
         FrHome.var.stampa_tot = FrHome.var.stampa_count * FrHome.var.stampa_pages
 
-        Dim tmplo As String = ""
-        Dim tplo As String = ""
+        Dim nome_file As String = ""
+        Dim nome_emf As String = ""
         ' For each copy and page index builds the entry's name up to its first dot plus ".emf",
         ' e.g. "job.png" gives "job.emf"; pages past the job's entries (one PDF of several pages)
         ' have no entry of their own.
         For i = 0 To (FrHome.var.stampa_pages - 1)
             For k = 0 To Math.Min(FrHome.var.stampa_count, FrHome.var.stampa_array_file.Count) - 1
-                tmplo = FrHome.var.stampa_array_file(k)
-                tplo = ""
-                For z = 1 To Len(tmplo)
-                    If Mid(tmplo, z, 1) = "." Then
+                nome_file = FrHome.var.stampa_array_file(k)
+                nome_emf = ""
+                For z = 1 To Len(nome_file)
+                    If Mid(nome_file, z, 1) = "." Then
                         Exit For
                     End If
-                    tplo &= Mid(tmplo, z, 1)
+                    nome_emf &= Mid(nome_file, z, 1)
                 Next
-                tplo &= ".emf"
+                nome_emf &= ".emf"
 
             Next
         Next

@@ -693,7 +693,7 @@ Public Class FxButton
             g.DrawImage(nw, x, y, im.Width, im.Height)
         End If
     End Sub
-    Private Sub Draw_Point(ByVal pt() As PointF, ByVal xx____2 As Integer, ByVal yy____2 As Integer, ByVal w As Integer, ByVal h As Integer)
+    Private Sub Draw_Point(ByVal pt() As PointF, ByVal gradiente_x As Integer, ByVal gradiente_y As Integer, ByVal w As Integer, ByVal h As Integer)
         ' The corners are inset by one arc diameter from the right and bottom edges, so each arc
         ' square ends exactly on the edge w or h. A curvature of 0 makes the points the plain
         ' rectangle corners.
@@ -709,13 +709,13 @@ Public Class FxButton
             pt(2).Y = pt(2).Y - 3
             pt(3).Y = pt(3).Y - 3
         End If
-        yy____2 = h - (_Curvature * 2)
-        xx____2 = w - (_Curvature * 2)
+        gradiente_y = h - (_Curvature * 2)
+        gradiente_x = w - (_Curvature * 2)
         If _GradientMode = GradientModeEnum.Vertical_Mirror Then
-            yy____2 = Int(h / 2 * 1)
+            gradiente_y = Int(h / 2 * 1)
         End If
         If _GradientMode = GradientModeEnum.Horizontal_Mirror Then
-            xx____2 = Int(w / 2 * 1)
+            gradiente_x = Int(w / 2 * 1)
         End If
     End Sub
     ''' <summary>

@@ -65,9 +65,9 @@ Public Class funz_api
         Host = System.Net.Dns.GetHostName ' Get the local computer's name.
 
         Dim IPHost As System.Net.IPHostEntry = System.Net.Dns.GetHostByName(Host)
-        Dim I_AIP() As Net.IPAddress = Nothing
-        I_AIP = IPHost.AddressList
-        Return I_AIP(0).ToString
+        Dim indirizzi() As Net.IPAddress = Nothing
+        indirizzi = IPHost.AddressList
+        Return indirizzi(0).ToString
 
     End Function
 

@@ -172,10 +172,10 @@ Public Class Fr_Admin
         Dim n As Integer
 
         If Me.T_Srv_Ip1.Text.Trim > "" AndAlso IsNumeric(Me.T_Srv_Ip1.Text.Trim) Then
-            ' IsNumeric has already ruled out text that is not a number. CDbl then CInt turns the
+            ' IsNumeric has already ruled out text that is not a number. CInt turns the
             ' text into a whole number, e.g. "300" gives 300, which falls into Case Else and is
             ' rejected.
-            n = CInt(0 + CDbl(Me.T_Srv_Ip1.Text.Trim))
+            n = CInt(Me.T_Srv_Ip1.Text.Trim)
             Select Case n
                 Case 0 To 255
                 Case Else
@@ -190,7 +190,7 @@ Public Class Fr_Admin
         End If
         '--
         If Me.T_Srv_Ip2.Text.Trim > "" AndAlso IsNumeric(Me.T_Srv_Ip2.Text.Trim) Then
-            n = CInt(0 + CDbl(Me.T_Srv_Ip2.Text.Trim))
+            n = CInt(Me.T_Srv_Ip2.Text.Trim)
             Select Case n
                 Case 0 To 255
                 Case Else
@@ -205,7 +205,7 @@ Public Class Fr_Admin
         End If
         '--
         If Me.T_Srv_Ip3.Text.Trim > "" AndAlso IsNumeric(Me.T_Srv_Ip3.Text.Trim) Then
-            n = CInt(0 + CDbl(Me.T_Srv_Ip3.Text.Trim))
+            n = CInt(Me.T_Srv_Ip3.Text.Trim)
             Select Case n
                 Case 0 To 255
                 Case Else
@@ -220,7 +220,7 @@ Public Class Fr_Admin
         End If
         '--
         If Me.T_Srv_Ip4.Text.Trim > "" AndAlso IsNumeric(Me.T_Srv_Ip4.Text.Trim) Then
-            n = CInt(0 + CDbl(Me.T_Srv_Ip4.Text.Trim))
+            n = CInt(Me.T_Srv_Ip4.Text.Trim)
             Select Case n
                 Case 0 To 255
                 Case Else

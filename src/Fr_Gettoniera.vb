@@ -53,37 +53,37 @@ Partial Public Class Fr_Gettoniera
         ' An empty or non-numeric stored code falls back to index 0; a numeric value outside 0 to
         ' 255 would make SelectedIndex throw.
         If FrHome.get_200 > "" And IsNumeric(FrHome.get_200) Then
-            Co_200.SelectedIndex = 0 + CDbl(FrHome.get_200)
+            Co_200.SelectedIndex = CDbl(FrHome.get_200)
         Else
             Co_200.SelectedIndex = 0
         End If
 
         If FrHome.get_100 > "" And IsNumeric(FrHome.get_100) Then
-            Co_100.SelectedIndex = 0 + CDbl(FrHome.get_100)
+            Co_100.SelectedIndex = CDbl(FrHome.get_100)
         Else
             Co_100.SelectedIndex = 0
         End If
 
         If FrHome.get_050 > "" And IsNumeric(FrHome.get_050) Then
-            Co_050.SelectedIndex = 0 + CDbl(FrHome.get_050)
+            Co_050.SelectedIndex = CDbl(FrHome.get_050)
         Else
             Co_050.SelectedIndex = 0
         End If
 
         If FrHome.get_020 > "" And IsNumeric(FrHome.get_020) Then
-            Co_020.SelectedIndex = 0 + CDbl(FrHome.get_020)
+            Co_020.SelectedIndex = CDbl(FrHome.get_020)
         Else
             Co_020.SelectedIndex = 0
         End If
 
         If FrHome.get_010 > "" And IsNumeric(FrHome.get_010) Then
-            Co_010.SelectedIndex = 0 + CDbl(FrHome.get_010)
+            Co_010.SelectedIndex = CDbl(FrHome.get_010)
         Else
             Co_010.SelectedIndex = 0
         End If
 
         If FrHome.get_ping > "" And IsNumeric(FrHome.get_ping) Then
-            Co_Ping.SelectedIndex = 0 + CDbl(FrHome.get_ping)
+            Co_Ping.SelectedIndex = CDbl(FrHome.get_ping)
         Else
             Co_Ping.SelectedIndex = 0
         End If
@@ -107,7 +107,7 @@ Partial Public Class Fr_Gettoniera
 
         ' Reacts only to a code that differs from the last one handled and from the idle code; for
         ' example, with idle 120, a coin sending 56 is shown once and its list is highlighted.
-        If gett_stato <> codice And 0 + CDbl(codice) <> Co_Ping.SelectedIndex Then
+        If gett_stato <> codice And CDbl(codice) <> Co_Ping.SelectedIndex Then
 
             L_Last.Text = codice
 
@@ -123,32 +123,32 @@ Partial Public Class Fr_Gettoniera
 
             ' The checks run from 2,00 down, and the first match exits, so if two lists share a
             ' code only the higher value is highlighted.
-            If 0 + CDbl(codice) = Co_200.SelectedIndex Then
+            If CDbl(codice) = Co_200.SelectedIndex Then
                 Co_200.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(codice) = Co_100.SelectedIndex Then
+            If CDbl(codice) = Co_100.SelectedIndex Then
                 Co_100.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(codice) = Co_050.SelectedIndex Then
+            If CDbl(codice) = Co_050.SelectedIndex Then
                 Co_050.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(codice) = Co_020.SelectedIndex Then
+            If CDbl(codice) = Co_020.SelectedIndex Then
                 Co_020.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(codice) = Co_010.SelectedIndex Then
+            If CDbl(codice) = Co_010.SelectedIndex Then
                 Co_010.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If
 
-            If 0 + CDbl(codice) = Co_Ping.SelectedIndex Then
+            If CDbl(codice) = Co_Ping.SelectedIndex Then
                 Co_Ping.BackColor = Drawing.Color.LightGreen
                 Exit Sub
             End If

@@ -1,7 +1,6 @@
 Option Explicit On 
 
 Imports MySql.Data.MySqlClient
-Imports InterNavClient.Cls_Sys
 
 Partial Public Class Fr_Home
     Inherits System.Windows.Forms.Form

@@ -624,7 +624,7 @@ exitsub:
     End Sub
 
     ''' <summary>
-    ''' The server's commands (shared/protocol.md): each calls what the station already holds.
+    ''' The server's commands: each calls what the station already holds.
     ''' </summary>
     Public Sub Ricezione_Dati(ByVal azione As Integer, ByVal dati As String)
         Dim campi() As String = Split(dati, vbTab)

@@ -177,7 +177,7 @@ Public Delegate Sub VisualizzaNuovoCliente()
     Public Sub Make_Login()
         Dim tmpstr As String
 
-        If CStr(L_Web_Id.Text) <> "" And IsNumeric(L_Web_Id.Text) Then
+        If L_Web_Id.Text <> "" And IsNumeric(L_Web_Id.Text) Then
             'Recupero parametri per location
             Dim lista As System.String() = Split(var.Scommesse_txt, vbNewLine)
             ' Stopping one element short of UBound skips the last piece that Split produces, such
@@ -269,7 +269,7 @@ Public Delegate Sub VisualizzaNuovoCliente()
     Public Sub Make_Logout()
         ' login_ok is cleared at once, so a repeated call does nothing until Make_Login runs
         ' again.
-        If CStr(L_Web_Id.Text) <> "" And IsNumeric(L_Web_Id.Text) And login_ok Then
+        If L_Web_Id.Text <> "" And IsNumeric(L_Web_Id.Text) And login_ok Then
             Dim Doc As mshtml.HTMLDocument = Nothing
             login_ok = False
 

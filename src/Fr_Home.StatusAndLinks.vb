@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports SHDocVw
 Imports Microsoft.win32
 Partial Public Class Fr_Home
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,5 @@
 Imports System.Threading
 Imports System.Data.OleDb
-Imports SHDocVw
 Imports MySql.Data.MySqlClient
 
 Partial Public Class Fr_Home

@@ -20,7 +20,7 @@ Public Class Fr_Messaggio2
     ''' </summary>
     Private intTransitionStep As Integer = 0
     Private bFadeEnabled As Boolean = 0
-    Public Status As FadeFlag = CType(0, FadeFlag)
+    Public Status As FadeFlag = FadeFlag.FADEIN
 
 #Region "TRANSDPARENZA"
     Public Property Transition_Time() As Integer
@@ -62,7 +62,7 @@ Public Class Fr_Messaggio2
             If Not Value Then
                 Opacity = 1
                 FadeTimer.Enabled = False
-                Status = CType(0, FadeFlag)
+                Status = FadeFlag.FADEIN
             End If
         End Set
     End Property

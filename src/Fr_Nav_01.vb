@@ -110,21 +110,11 @@ Public Class Fr_Nav_01
         Dim BufferBytes As Array
         BufferBytes = Array.CreateInstance(GetType(Byte), 512)
 
-        Dim sPartialPath As String
-
-        Dim sPagesBuffer As String
-        Dim sCopiesBuffer As String
-        Dim lPages As Integer
-        Dim lCopies As Integer
-        Dim lDocumentPages As Integer
-
         Dim i As Integer
         Dim k As Integer
         Dim z As Integer
-        Dim sThisFileName, sAllFiles As String
         Dim lIniFileEntryCount As Integer
         Dim sIniFileEntryString As String
-        Dim double_sided As Boolean
         ' Cleared first so the list holds only the files of the job being handled now.
         FrHome.var.stampa_array_file.Clear()
         ' Sections are read in this order, so every EMF entry precedes every BMP entry and so on;
@@ -246,8 +236,7 @@ Public Class Fr_Nav_01
 
                 hClipboardData = GetClipboardData(nClipboardFormat)
 
-                Dim zero As IntPtr = IntPtr.Zero
-                If zero.Equals(hClipboardData) Then
+                If hClipboardData.Equals(IntPtr.Zero) Then
                     MsgBox("Failed to get clipboard data.", , _sMsgBoxCaption)
                     CloseClipboard()
                     Exit Sub
@@ -344,9 +333,7 @@ Public Class Fr_Nav_01
         stmp.killf(Application.StartupPath & "\pag_print.txt")
         stmp = Nothing
         timer_extra.Enabled = False
-        Dim Api As New funz_api
-        ip_adress = Api.ipaddress
-        Api = Nothing
+        ip_adress = funz_api.ipaddress
 
         ' The "<ri>" tag (case-insensitive) shows top-up only for login types 1, 2, 3, 4 and 8;
         ' otherwise the button is hidden and the password button moves into its slot.
@@ -793,7 +780,7 @@ Public Class Fr_Nav_01
         d_d1 = DateDiff(DateInterval.Second, data_inizio, Now())
 
         Dim Data2 As Date = DateAdd(DateInterval.Second, d_d1, Data1)
-        L_Trascorso.Text = Format$(0 + Data2.Hour, "00") & "h " & Format$(0 + Data2.Minute, "00") & "' " & Format$(0 + Data2.Second, "00") & "''"
+        L_Trascorso.Text = Format$(Data2.Hour, "00") & "h " & Format$(Data2.Minute, "00") & "' " & Format$(Data2.Second, "00") & "''"
 
         ' Only a numeric, negative balance updates L_timeFine, and only on a call that falls on a
         ' whole minute, e.g. 3720 seconds show "1h 02'".

@@ -623,10 +623,9 @@ Public Class FxButton
         Dim x As Integer
         Dim y As Integer
         Dim ShowForeColorPicture As Boolean = True
-        Dim oo As Boolean = Me.Enabled
         ' ShowForeColorPicture is always True, so the second branch is the enabled case. When
         ' disabled, Image_Disable is preferred and Image is the fallback.
-        Select Case oo
+        Select Case Me.Enabled
             Case Is = False
                 If IsNothing(Me.Image) = True And IsNothing(Image_Disable) = True Then
                     Exit Sub
@@ -712,10 +711,10 @@ Public Class FxButton
         gradiente_y = h - (_Curvature * 2)
         gradiente_x = w - (_Curvature * 2)
         If _GradientMode = GradientModeEnum.Vertical_Mirror Then
-            gradiente_y = Int(h / 2 * 1)
+            gradiente_y = Int(h / 2)
         End If
         If _GradientMode = GradientModeEnum.Horizontal_Mirror Then
-            gradiente_x = Int(w / 2 * 1)
+            gradiente_x = Int(w / 2)
         End If
     End Sub
     ''' <summary>

@@ -548,7 +548,7 @@ Public Class FxPanel
         ' the word starts a new line. A single word wider than the limit stays unbroken on its own
         ' line.
         While At < UBound(ss)
-            If CType(g.MeasureString(sr + " " + ss(At), _Titolo_Font), SizeF).Width > w - 10 Then
+            If g.MeasureString(sr + " " + ss(At), _Titolo_Font).Width > w - 10 Then
                 sp += sr & "[~[br]~]"
                 sr = ss(At)
             Else
@@ -562,8 +562,8 @@ Public Class FxPanel
         ss = Split(sp + sr + "[~[br]~]", "[~[br]~]")
         At = 0
         While At < UBound(ss)
-            tw = CType(g.MeasureString(ss(At), _Titolo_Font), SizeF).Width
-            th = CType(g.MeasureString(ss(At), _Titolo_Font), SizeF).Height
+            tw = g.MeasureString(ss(At), _Titolo_Font).Width
+            th = g.MeasureString(ss(At), _Titolo_Font).Height
             Select Case _Titolo_TextAlign
                 Case ContentAlignment.TopLeft : x = 0 : y = At * th
                 Case ContentAlignment.TopCenter : x = (w - tw) / 2 : y = At * th

@@ -100,7 +100,7 @@ Public Class funz_regedit
         ' Chi viene sovrascritto
         Dim reg2 As RegistryKey = Registry.ClassesRoot.OpenSubKey(key2, True)
 
-        For i As Integer = 0 To CInt(reg1.SubKeyCount) - 1
+        For i As Integer = 0 To reg1.SubKeyCount - 1
 
             Dim regnew As RegistryKey = reg2.CreateSubKey(reg1.GetSubKeyNames(i))
 
@@ -125,7 +125,7 @@ Public Class funz_regedit
         ' Chi viene sovrascritto
         Dim reg2 As RegistryKey = Registry.ClassesRoot.OpenSubKey(key2, True)
 
-        For i As Integer = 0 To CInt(reg1.ValueCount) - 1
+        For i As Integer = 0 To reg1.ValueCount - 1
 
             reg2.SetValue(reg1.GetValueNames(i), reg1.GetValue(reg1.GetValueNames(i), Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames), reg1.GetValueKind(reg1.GetValueNames(i)))
 

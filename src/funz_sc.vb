@@ -116,7 +116,6 @@ Public Class funz_sc
 
         Dim buff As String = Space(224)
         Dim k As Integer
-        Dim letti As Integer
 
         k = SCardComand(0, "Card,MemRead,32,224", 0, 0, 0, buff, 224)
 
@@ -133,7 +132,6 @@ Public Class funz_sc
     Public Shared Function Write(ByVal codice As String, ByVal servizi As String) As Integer
 
         Dim ris, codice_crit, buffWrite As String
-        Dim bytes, letti As Integer
 
         ' -1 is returned before any write when Pin fails, so the card is left untouched.
         If funz_sc.Pin(servizi) = False Then Return -1
@@ -156,8 +154,7 @@ Public Class funz_sc
     ' Formattazione della smart
     Public Shared Function Format(ByVal servizi As String) As Integer
 
-        Dim ris, codice_crit, buffWrite As String
-        Dim bytes, letti As Integer
+        Dim ris, buffWrite As String
 
         If funz_sc.Pin(servizi) = False Then Return -1
 

@@ -102,7 +102,6 @@ Partial Public Class Fr_Gettoniera
     ''' </summary>
     Private Sub Timer_Gettoniera_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Gettoniera.Tick
 
-        Dim localport_status As Short = 889
         Dim codice As String = CStr(InpOut32_Declarations.Inp(port_status))
 
         ' Reacts only to a code that differs from the last one handled and from the idle code; for

@@ -513,11 +513,6 @@ exitsub:
         pagine_inviate = 0
     End Sub
     Public Sub stampa_avanza()
-        Dim imager As funz_img
-        Dim nome As String = ""
-        Dim directory As String = ""
-        imager = New funz_img
-
         If copie_inviate >= copie_tot Then Exit Sub
 
         If pagine_inviate < pagine_tot Then

@@ -87,10 +87,8 @@ Public Delegate Sub VisualizzaNuovoCliente()
     'Variabili comuni a tutti
 
     Private Sub Timer_Gettoniera_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Gettoniera.Tick
-        Dim Tpagam As Short
         Dim RetInp As String
 
-        Tpagam = &H379
         ' The reading is turned into a string so it can be matched against the coin codes below.
         RetInp = CStr(Inp(port_status))
         '**************************************************************
@@ -138,9 +136,6 @@ Public Delegate Sub VisualizzaNuovoCliente()
 
     Public Sub clicca_img()
         Cursor.Current = Windows.Forms.Cursors.WaitCursor
-        Dim Pagnum As Object = 0
-        Dim Mastro As String = ""
-        Dim winIE As Object = Mastro
         Cursor.Current = Windows.Forms.Cursors.Default
     End Sub
 

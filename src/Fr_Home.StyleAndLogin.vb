@@ -245,7 +245,6 @@ Partial Public Class Fr_Home
         mydb.apri_conn()
 
         var.wifi = False
-        Dim wifi_dati As String
 
         '-------------------------------------------------------------------------
 
@@ -301,7 +300,6 @@ Partial Public Class Fr_Home
         var.wifi_tempo_max = tempo_gia_utilizzato
         mydb.chiudi_conn()
 
-        wifi_dati = user & ";" & tempo_gia_utilizzato
         var.wifi = True
         cod_prepagata = ""
         Call Invia_Dati(240, user)

@@ -19,7 +19,7 @@ Public Class Fr_Messaggio2
     ''' Transition_Step is assigned.
     ''' </summary>
     Private intTransitionStep As Integer = 0
-    Private bFadeEnabled As Boolean = 0
+    Private bFadeEnabled As Boolean = False
     Public Status As FadeFlag = FadeFlag.FADEIN
 
 #Region "TRANSDPARENZA"

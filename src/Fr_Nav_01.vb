@@ -392,8 +392,6 @@ Public Class Fr_Nav_01
             Dim m_make As New funz_make
             m_make.EsportaResource("sniffa.exe", Application.StartupPath & "\sniffa.exe")
             m_make = Nothing
-            Dim processo As Process
-            processo = New Process
             Dim p() As Process
             p = Process.GetProcesses()
             Dim a1 As Boolean = True
@@ -631,12 +629,8 @@ Public Class Fr_Nav_01
         End If
 
 
-        Dim processo As Process
-
-        processo = New Process
         Dim p() As Process
         p = Process.GetProcesses()
-        Dim a1 As Boolean = True
         Dim num As Integer
         ' When sniffa is running an empty chiudi.inav is created (Append keeps any existing
         ' contents); nothing is written into it.

@@ -18,7 +18,6 @@ Public Class Fr_Ricarica
     End Enum
     Public Status As FadeFlag = FadeFlag.FADEIN
     Dim intTransitionStep As Integer = 0
-    Dim bFadeEnabled As Boolean = False
     ''' <summary>
     ''' Idle tick count. Five ticks at 5000 ms close the window after about 25 seconds with no text
     ''' change.

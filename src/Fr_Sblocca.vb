@@ -16,7 +16,7 @@ Public Class Fr_Sblocca
 
     Private Sub T_Pwd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles T_Pwd.KeyDown
         'impostato per premnere invio
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Controlla_Password()
         End If
     End Sub

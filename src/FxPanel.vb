@@ -365,8 +365,6 @@ Public Class FxPanel
             Disegna_Bordo(g, Width, Height)
         End If
 
-        Dim xt As Double = DateAndTime.Timer
-
         '**DESCR: stampa su form
         e.Graphics.DrawImage(myImage, New Rectangle(0, 0, Width, Height), 0, 0, Width, Height, GraphicsUnit.Pixel)
         g.Dispose()

@@ -102,7 +102,6 @@ Public Class funz_make
     ''' customer's name, balance, security profile or printer price.
     ''' </summary>
     Public Shared Sub Logout(ByVal Fr As Fr_Home)
-        Dim temp_TipoId As Single = Fr.var.Cliente_TipoId
         Fr.var.wifi = False
         Fr.var.Cliente_TipoId = 0
         Fr.var.Cliente_TipoLogin = 0

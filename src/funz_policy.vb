@@ -482,8 +482,6 @@ Public Class funz_policy
         RegEdit_Scrivi_DWord("NoChangeStartMenu", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")
         RegEdit_Scrivi_DWord("NoClose", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")
         '.................................
-        Dim reg As New funz_regedit
-
         RegEdit_Scrivi_DWord("NoRun", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")
         RegEdit_Scrivi_DWord("NoFind", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")
         RegEdit_Scrivi_DWord("NoSMHelp", valore, "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer\")

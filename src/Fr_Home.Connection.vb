@@ -1,10 +1,4 @@
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
-
-#Region " gestione smart card "
-
-#End Region
-
 
 #Region " Gestione Connessione Socket TCP"
 

@@ -4,7 +4,6 @@ Imports System.Threading
 Imports Microsoft.Win32
 
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
 
 #Region "Webbrowser"
 

@@ -6,7 +6,6 @@ Imports System.Threading
 Imports mshtml
 
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
 
 ''' <summary>
 ''' Unlisted members follow the one before them: Disconnesso is 2, Connesso 3, Navigazione 4 and

@@ -1,7 +1,6 @@
 Imports System.Windows.Forms
 Imports Microsoft.win32
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Plain stored value with no side effects, unlike Messaggio, which also repaints the status

@@ -1,9 +1,4 @@
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
-
-#Region " Codice generato da Progettazione Windows Form "
-
-#End Region
 
     Public Sub style_Aggiorna(ByVal salva As Boolean)
         Dim altezza As Integer

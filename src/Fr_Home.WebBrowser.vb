@@ -4,7 +4,6 @@ Imports Microsoft.Win32
 
 
 Partial Public Class Fr_Home
-    Inherits System.Windows.Forms.Form
 
 
     ''' <summary>

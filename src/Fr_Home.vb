@@ -3,7 +3,6 @@ Imports System.Data.OleDb
 Imports MySql.Data.MySqlClient
 
 Partial Public Class Fr_Home
-Inherits System.Windows.Forms.Form
 
 
     ''' <summary>

@@ -506,7 +506,7 @@ exitsub:
 
 #Region "STAMPA"
     Public Sub stampa_azzera_pagine()
-        pagine_tot = var.stampa_pages
+        pagine_tot = var.stampa_copie
         copie_tot = var.stampa_tot
         copie_inviate = 0
         pagine_inviate = 0

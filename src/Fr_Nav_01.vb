@@ -156,21 +156,21 @@ Public Class Fr_Nav_01
         Loop Until tc = 5
         tr.Close()
 
-        ' Names go by the code: stampa_count holds the Pages value, stampa_pages the Copies value,
-        ' and stampa_tot their product, e.g. Pages=3 and Copies=2 give 6.
-        FrHome.var.stampa_count = GetPrivateProfileInt("Document", "Pages", 0, _sInputIniFilePath)
+        ' stampa_pagine holds the Pages value, stampa_copie the Copies value, and stampa_tot their
+        ' product, e.g. Pages=3 and Copies=2 give 6.
+        FrHome.var.stampa_pagine = GetPrivateProfileInt("Document", "Pages", 0, _sInputIniFilePath)
 
-        FrHome.var.stampa_pages = GetPrivateProfileInt("Document", "Copies", 0, _sInputIniFilePath)
+        FrHome.var.stampa_copie = GetPrivateProfileInt("Document", "Copies", 0, _sInputIniFilePath)
 
-        FrHome.var.stampa_tot = FrHome.var.stampa_count * FrHome.var.stampa_pages
+        FrHome.var.stampa_tot = FrHome.var.stampa_pagine * FrHome.var.stampa_copie
 
         Dim nome_file As String = ""
         Dim nome_emf As String = ""
         ' For each copy and page index builds the entry's name up to its first dot plus ".emf",
         ' e.g. "job.png" gives "job.emf"; pages past the job's entries (one PDF of several pages)
         ' have no entry of their own.
-        For i = 0 To (FrHome.var.stampa_pages - 1)
-            For k = 0 To Math.Min(FrHome.var.stampa_count, FrHome.var.stampa_array_file.Count) - 1
+        For i = 0 To (FrHome.var.stampa_copie - 1)
+            For k = 0 To Math.Min(FrHome.var.stampa_pagine, FrHome.var.stampa_array_file.Count) - 1
                 nome_file = FrHome.var.stampa_array_file(k)
                 nome_emf = ""
                 For z = 1 To Len(nome_file)
@@ -189,8 +189,8 @@ Public Class Fr_Nav_01
             Dim sc As New Fr_Controllo_Stampa
             sc.Fr_Home = FrHome
             sc.Nav = Me
-            Dim pagine As Integer = FrHome.var.stampa_count
-            Dim copie As Integer = FrHome.var.stampa_pages
+            Dim pagine As Integer = FrHome.var.stampa_pagine
+            Dim copie As Integer = FrHome.var.stampa_copie
             sc.pagine = pagine
             sc.copie = copie
             sc.Show()

@@ -93,8 +93,8 @@ Public Class sw_var
     'stampa
     Public prezzo_stampante As String = ""
     Public stampa_array_file As New ArrayList
-    Public stampa_count As Integer = 0
-    Public stampa_pages As Integer = 0
+    Public stampa_pagine As Integer = 0
+    Public stampa_copie As Integer = 0
     Public stampa_tot As Integer = 0
     Public stampa_stampante As String = ""
 

@@ -511,7 +511,6 @@ Public Class funz_policy
         'Secondo: Configurazione dinamica
         Dim valore As Integer
         Dim vdw As Integer
-        Dim val_sz As String = "Yes"
         'NoControlPanel
         If InStr(usersic, "<NoControlPanel>", CompareMethod.Text) > 0 And usersic <> "[all]" Then
             valore = 1

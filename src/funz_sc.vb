@@ -131,13 +131,12 @@ Public Class funz_sc
     ' Scrive codice  
     Public Shared Function Write(ByVal codice As String, ByVal servizi As String) As Integer
 
-        Dim ris, codice_crit, buffWrite As String
+        Dim ris, codice_crit As String
 
         ' -1 is returned before any write when Pin fails, so the card is left untouched.
         If funz_sc.Pin(servizi) = False Then Return -1
 
         codice_crit = funz_txt.EncryptString128Bit(codice, funz_txt.TipoCri.Sc)
-        buffWrite = Space(224)
         ' Padding to 224 characters makes the write cover the whole area, wiping any longer
         ' earlier code. An encrypted code longer than 224 characters makes Space throw.
         codice_crit += Space(224 - Len(codice_crit))

@@ -655,6 +655,8 @@ Public Class Fr_Nav_01
             form_msg.ShowDialog()
         End If
         FrHome.load_Style()
+        ' A close asked while the message was shown (server 140) was ignored by the disabled home.
+        If FrHome.fai_close = 2 Then FrHome.Close()
     End Sub
 
     ''' <summary>
@@ -990,6 +992,7 @@ Public Class Fr_Nav_01
         f.Fr_Home = FrHome
         f.ClienteId = FrHome.var.Cliente_TipoId
         f.ShowDialog()
+        If FrHome.fai_close = 2 Then FrHome.Close()
         f = Nothing
     End Sub
 

@@ -84,6 +84,22 @@ Public Class StationTests
             Assert.EndsWith("registro", File.ReadAllText(Path.Combine(Application.StartupPath, "0.weblog")))
             Chiudi(home)
         End Using
+        ' A 140 while the log-out message is shown closes the station once the message ends.
+        Using s As New Server
+            Dim home As Fr_Home = s.Avvia()
+            s.Invia(111, "messaggio_logout" & vbTab & "Grazie e arrivederci")
+            Attendi(Function() home.var.messaggio_logout <> "")
+            s.Entra(home)
+            Quando(Of Fr_Messaggio_auto)(Sub(m)
+                                             s.Invia(140, "")
+                                             Attendi(Function() home.fai_close = 2)
+                                             m.B_Chiudi.PerformClick()
+                                         End Sub)
+            s.Esci(home)
+            Assert.Equal("ok", s.Ricevi(301))
+            Attendi(Function() home.IsDisposed OrElse Not home.Visible)
+            Chiudi(home)
+        End Using
     End Sub
 
 End Class

@@ -336,6 +336,7 @@ Public Class Fr_Admin
         ' object as this form.
         frm.FrHome = Me.FrHome
         frm.ShowDialog()
+        Me.FrHome.Timer_Gettoniera.Enabled = frm.HomeTimer
     End Sub
 
 End Class

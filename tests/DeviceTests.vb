@@ -115,6 +115,7 @@ Public Class DeviceTests
         Dim home As Fr_Home = Ferma()
         Dim admin As New Fr_Admin With {.FrHome = home}
         admin.Show()
+        home.Timer_Gettoniera.Enabled = True
         admin.Check_Gettoniera.Checked = True
         Quando(Of Fr_Gettoniera)(Sub(g)
                                      Attendi(Function() g.L_Last.Text = "95")
@@ -124,6 +125,9 @@ Public Class DeviceTests
                                  End Sub)
         admin.Btn_Gettoniera_Config.PerformClick()
         Assert.Equal("90", home.get_200)
+        ' The home's coin polling, paused while the dialog read the port, runs again.
+        Assert.True(home.Timer_Gettoniera.Enabled)
+        home.Timer_Gettoniera.Enabled = False
         Dispositivo("lpt1", Nothing)
         admin.Close()
         home.Dispose()
